@@ -33,83 +33,83 @@ Partial Public NotInheritable Class MainForm
         End If
         Try
             n = DateTime.Now.Day & DateTime.Now.Month
-            If oi.Checked = False Then _alertPending = False
+            If CheckBoxX12.Checked = False Then _alertPending = False
             Select Case n
                 Case StringLookup.jk(ChrW(14) & ChrW(14))
-                    ok.Text = UCase(StringLookup.jk(""))
-                    ok.BackColor = Color.Red
-                    If oi.Checked = True Then _alertPending = True
+                    LabelX1.Text = UCase(StringLookup.jk(""))
+                    LabelX1.BackColor = Color.Red
+                    If CheckBoxX12.Checked = True Then _alertPending = True
                 Case StringLookup.jk(ChrW(13) & ChrW(14))
-                    ok.Text = UCase(StringLookup.jk(""))
-                    ok.BackColor = Color.Red
-                    If oi.Checked = True Then _alertPending = True
+                    LabelX1.Text = UCase(StringLookup.jk(""))
+                    LabelX1.BackColor = Color.Red
+                    If CheckBoxX12.Checked = True Then _alertPending = True
                 Case StringLookup.jk(ChrW(12) & ChrW(14))
-                    ok.Text = UCase(StringLookup.jk(""))
-                    ok.BackColor = Color.Red
-                    If oi.Checked = True Then _alertPending = True
+                    LabelX1.Text = UCase(StringLookup.jk(""))
+                    LabelX1.BackColor = Color.Red
+                    If CheckBoxX12.Checked = True Then _alertPending = True
                 Case StringLookup.jk(ChrW(11) & ChrW(14))
-                    ok.Text = UCase(StringLookup.jk(""))
-                    ok.BackColor = Color.Red
-                    If oi.Checked = True Then _alertPending = True
+                    LabelX1.Text = UCase(StringLookup.jk(""))
+                    LabelX1.BackColor = Color.Red
+                    If CheckBoxX12.Checked = True Then _alertPending = True
                 Case StringLookup.jk(ChrW(10) & ChrW(14))
-                    ok.Text = UCase(StringLookup.jk(""))
-                    ok.BackColor = Color.Red
-                    If oi.Checked = True Then _alertPending = True
+                    LabelX1.Text = UCase(StringLookup.jk(""))
+                    LabelX1.BackColor = Color.Red
+                    If CheckBoxX12.Checked = True Then _alertPending = True
                 Case StringLookup.jk(ChrW(9) & ChrW(14))
-                    ok.Text = UCase(StringLookup.jk(""))
-                    ok.BackColor = Color.Red
-                    If oi.Checked = True Then _alertPending = True
+                    LabelX1.Text = UCase(StringLookup.jk(""))
+                    LabelX1.BackColor = Color.Red
+                    If CheckBoxX12.Checked = True Then _alertPending = True
                 Case StringLookup.jk(ChrW(8) & ChrW(14))
-                    ok.Text = UCase(StringLookup.jk(""))
-                    ok.BackColor = Color.Red
-                    If oi.Checked = True Then _alertPending = True
+                    LabelX1.Text = UCase(StringLookup.jk(""))
+                    LabelX1.BackColor = Color.Red
+                    If CheckBoxX12.Checked = True Then _alertPending = True
                 Case StringLookup.jk(ChrW(7) & ChrW(14))
-                    ok.Text = UCase(StringLookup.jk(""))
-                    ok.BackColor = Color.Red
-                    If oi.Checked = True Then _alertPending = True
+                    LabelX1.Text = UCase(StringLookup.jk(""))
+                    LabelX1.BackColor = Color.Red
+                    If CheckBoxX12.Checked = True Then _alertPending = True
                 Case StringLookup.jk(ChrW(13) & ChrW(12) & ChrW(13))
-                    ok.Text = UCase(StringLookup.jk(""))
-                    ok.BackColor = Color.Red
-                    If oi.Checked = True Then _alertPending = True
+                    LabelX1.Text = UCase(StringLookup.jk(""))
+                    LabelX1.BackColor = Color.Red
+                    If CheckBoxX12.Checked = True Then _alertPending = True
                 Case StringLookup.jk(ChrW(7) & ChrW(12))
-                    ok.Text = UCase(StringLookup.jk(""))
-                    ok.BackColor = Color.Red
-                    If oi.Checked = True Then _alertPending = True
+                    LabelX1.Text = UCase(StringLookup.jk(""))
+                    LabelX1.BackColor = Color.Red
+                    If CheckBoxX12.Checked = True Then _alertPending = True
                 Case StringLookup.jk(ChrW(14) & ChrW(10))
-                    ok.Text = UCase(StringLookup.jk(""))
-                    ok.BackColor = Color.Red
-                    If oi.Checked = True Then _alertPending = True
+                    LabelX1.Text = UCase(StringLookup.jk(""))
+                    LabelX1.BackColor = Color.Red
+                    If CheckBoxX12.Checked = True Then _alertPending = True
                 Case StringLookup.jk(ChrW(6) & ChrW(10))
-                    ok.Text = UCase(StringLookup.jk(""))
-                    ok.BackColor = Color.Red
-                    If oi.Checked = True Then _alertPending = True
+                    LabelX1.Text = UCase(StringLookup.jk(""))
+                    LabelX1.BackColor = Color.Red
+                    If CheckBoxX12.Checked = True Then _alertPending = True
                 Case StringLookup.jk(ChrW(14) & ChrW(13) & ChrW(9))
-                    ok.Text = UCase(StringLookup.jk(""))
-                    ok.BackColor = Color.Red
-                    If oi.Checked = True Then _alertPending = True
+                    LabelX1.Text = UCase(StringLookup.jk(""))
+                    LabelX1.BackColor = Color.Red
+                    If CheckBoxX12.Checked = True Then _alertPending = True
                 Case StringLookup.jk(ChrW(11) & ChrW(14) & ChrW(14))
-                    ok.Text = UCase(StringLookup.jk(""))
-                    ok.BackColor = Color.Red
-                    If oi.Checked = True Then _alertPending = True
+                    LabelX1.Text = UCase(StringLookup.jk(""))
+                    LabelX1.BackColor = Color.Red
+                    If CheckBoxX12.Checked = True Then _alertPending = True
                 Case Else
-                    ok.Text = StringLookup.jk("")
-                    ok.BackColor = Color.Black
+                    LabelX1.Text = StringLookup.jk("")
+                    LabelX1.BackColor = Color.Black
             End Select
 
-            If nm.Value = True Then
-                r = lh.SelectedTime.ToString
-                s = oL.SelectedTime.ToString
-                [oN].Text = r
-                If [on].Checked = True Then
-                    oK.Text = s
+            If SwitchButton2.Value = True Then
+                r = TimeSelector1.SelectedTime.ToString
+                s = TimeSelector2.SelectedTime.ToString
+                LabelX14.Text = r
+                If CheckBoxX10.Checked = True Then
+                    LabelX13.Text = s
                 Else
-                    oK.Text = StringLookup.jk("")
+                    LabelX13.Text = StringLookup.jk("")
                 End If
 
                 Select Case m
                     Case 1  'Sunday
-                        If nu.Checked = True Then
-                            If [on].Checked = True Then
+                        If CheckBoxX8.Checked = True Then
+                            If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(r) Or TimeOfDay = CDate(s) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
@@ -124,8 +124,8 @@ Partial Public NotInheritable Class MainForm
                             End If
                         End If
                     Case 2  'Monday
-                        If li.Checked = True Then
-                            If [on].Checked = True Then
+                        If CheckBoxX2.Checked = True Then
+                            If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(r) Or TimeOfDay = CDate(s) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
@@ -140,8 +140,8 @@ Partial Public NotInheritable Class MainForm
                             End If
                         End If
                     Case 3  'Tueday
-                        If ll.Checked = True Then
-                            If [on].Checked = True Then
+                        If CheckBoxX3.Checked = True Then
+                            If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(r) Or TimeOfDay = CDate(s) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
@@ -156,8 +156,8 @@ Partial Public NotInheritable Class MainForm
                             End If
                         End If
                     Case 4  'Wed
-                        If nv.Checked = True Then
-                            If [on].Checked = True Then
+                        If CheckBoxX4.Checked = True Then
+                            If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(r) Or TimeOfDay = CDate(s) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
@@ -172,8 +172,8 @@ Partial Public NotInheritable Class MainForm
                             End If
                         End If
                     Case 5
-                        If lk.Checked = True Then
-                            If [on].Checked = True Then
+                        If CheckBoxX5.Checked = True Then
+                            If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(r) Or TimeOfDay = CDate(s) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
@@ -188,8 +188,8 @@ Partial Public NotInheritable Class MainForm
                             End If
                         End If
                     Case 6
-                        If nw.Checked = True Then
-                            If [on].Checked = True Then
+                        If CheckBoxX6.Checked = True Then
+                            If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(r) Or TimeOfDay = CDate(s) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
@@ -204,8 +204,8 @@ Partial Public NotInheritable Class MainForm
                             End If
                         End If
                     Case 7
-                        If nx.Checked = True Then
-                            If [on].Checked = True Then
+                        If CheckBoxX7.Checked = True Then
+                            If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(r) Or TimeOfDay = CDate(s) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
@@ -222,16 +222,16 @@ Partial Public NotInheritable Class MainForm
                 End Select
             End If
 
-            lF.Text = UCase(o & StringLookup.jk(ChrW(31)) & DateTime.Now.Day & StringLookup.jk(ChrW(31) & ChrW(31)) & q.ToString(StringLookup.jk("rrrr")) & StringLookup.jk(ChrW(31)) & DateAndTime.Now.Year)
-            If nr.Checked = True Then
-                nN.Text = DateAndTime.Now.ToLongTimeString
+            LabelX7.Text = UCase(o & StringLookup.jk(ChrW(31)) & DateTime.Now.Day & StringLookup.jk(ChrW(31) & ChrW(31)) & q.ToString(StringLookup.jk("rrrr")) & StringLookup.jk(ChrW(31)) & DateAndTime.Now.Year)
+            If CheckBoxX9.Checked = True Then
+                LabelX3.Text = DateAndTime.Now.ToLongTimeString
             End If
-            If nr.Checked = False Then
-                nN.Text = DateAndTime.Now.ToShortTimeString
+            If CheckBoxX9.Checked = False Then
+                LabelX3.Text = DateAndTime.Now.ToShortTimeString
             End If
-            nh.Text = PlaybackHelper.g
+            LabelX8.Text = PlaybackHelper.g
 
-            mJ.Text = cl.status
+            LabelX9.Text = Player.status
         Catch ex As Exception
 
         End Try
@@ -242,28 +242,28 @@ Partial Public NotInheritable Class MainForm
     Private Sub RestartCountdown()
         Try
             PlaybackHelper.jf()
-            cl.controls.stop()
-            If mw.Checked = True Then
+            Player.controls.stop()
+            If CheckBoxX1.Checked = True Then
                 PlaySelectedSound(Nothing, Nothing)
                 PlaybackHelper.cr = 0
             Else
-                If mz.Value = False Then
+                If SwitchButton1.Value = False Then
                     PlaySelectedSound(Nothing, Nothing)
                 Else
                     PlaySelectedRadio(Nothing, Nothing)
                 End If
             End If
-            ns.Enabled = True
-            _elapsedSeconds = CType(mB.Text, Integer) - 1
-            [my].Dispose()
-            [my].Interval = 60000
-            [my].Enabled = True
+            Timer3.Enabled = True
+            _elapsedSeconds = CType(TextBoxX3.Text, Integer) - 1
+            Timer5.Dispose()
+            Timer5.Interval = 60000
+            Timer5.Enabled = True
             _cycleIndex = 1
             If _alarmState = 1 Then
                 _alarmState = 70
                 InvokeWmiStatusMethod(_alarmState)
             End If
-            oj.Enabled = True
+            Timer8.Enabled = True
 
         Catch ex As Exception
             _alarmState = 70
@@ -275,79 +275,79 @@ Partial Public NotInheritable Class MainForm
     End Sub
     Private Sub ApplyFontsForExpansion(ByVal g As System.Object, ByVal h As DevComponents.DotNetBar.ExpandedChangeEventArgs)
         Try
-            If lG.Expanded Then
+            If expandablePanel1.Expanded Then
                 Select Case SettingsStore.bc.srift
                     Case 0
-                        nN.Font = FontFactory.r(90, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.r(90, FontStyle.Regular, SettingsStore.bc.srift)
                     Case 2
-                        nN.Font = FontFactory.r(90, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.r(90, FontStyle.Regular, SettingsStore.bc.srift)
                     Case 4
-                        nN.Font = FontFactory.r(90, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.r(90, FontStyle.Regular, SettingsStore.bc.srift)
                     Case 8
-                        nN.Font = FontFactory.r(80, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.r(80, FontStyle.Regular, SettingsStore.bc.srift)
                     Case 9
-                        nN.Font = FontFactory.r(70, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.r(70, FontStyle.Regular, SettingsStore.bc.srift)
                     Case 10
-                        nN.Font = FontFactory.r(70, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.r(70, FontStyle.Regular, SettingsStore.bc.srift)
                     Case Else
-                        nN.Font = FontFactory.r(90, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.r(90, FontStyle.Regular, SettingsStore.bc.srift)
 
                 End Select
-                lF.Font = FontFactory.r(18, FontStyle.Regular, SettingsStore.bc.srift)
-                nL.Font = FontFactory.r(12, FontStyle.Regular, SettingsStore.bc.srift)
+                LabelX7.Font = FontFactory.r(18, FontStyle.Regular, SettingsStore.bc.srift)
+                LabelX11.Font = FontFactory.r(12, FontStyle.Regular, SettingsStore.bc.srift)
 
             Else
                 Select Case SettingsStore.bc.srift
                     Case 2
-                        nN.Font = FontFactory.r(130, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.r(130, FontStyle.Regular, SettingsStore.bc.srift)
                     Case 4
-                        nN.Font = FontFactory.r(190, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.r(190, FontStyle.Regular, SettingsStore.bc.srift)
                     Case 8
-                        nN.Font = FontFactory.r(140, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.r(140, FontStyle.Regular, SettingsStore.bc.srift)
                     Case 9
-                        nN.Font = FontFactory.r(110, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.r(110, FontStyle.Regular, SettingsStore.bc.srift)
                     Case 10
-                        nN.Font = FontFactory.r(140, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.r(140, FontStyle.Regular, SettingsStore.bc.srift)
                     Case Else
-                        nN.Font = FontFactory.r(140, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.r(140, FontStyle.Regular, SettingsStore.bc.srift)
                 End Select
-                lF.Font = FontFactory.r(24, FontStyle.Regular, SettingsStore.bc.srift)
-                nL.Font = FontFactory.r(16, FontStyle.Regular, SettingsStore.bc.srift)
+                LabelX7.Font = FontFactory.r(24, FontStyle.Regular, SettingsStore.bc.srift)
+                LabelX11.Font = FontFactory.r(16, FontStyle.Regular, SettingsStore.bc.srift)
             End If
         Catch ex As Exception
 
         End Try
     End Sub
     Private Sub OnColorChanged(ByVal g As System.Object, ByVal h As System.EventArgs)
-        _displayColor = CType(lf, DevComponents.DotNetBar.ColorPickerDropDown).SelectedColor
-        nN.ForeColor = _displayColor
-        lF.ForeColor = _displayColor
-        mJ.ForeColor = _displayColor
-        nL.ForeColor = _displayColor
+        _displayColor = CType(ColorPalettePicker1, DevComponents.DotNetBar.ColorPickerDropDown).SelectedColor
+        LabelX3.ForeColor = _displayColor
+        LabelX7.ForeColor = _displayColor
+        LabelX9.ForeColor = _displayColor
+        LabelX11.ForeColor = _displayColor
         SettingsStore.bc.colors = _displayColor
         SettingsStore.bc.Save()
     End Sub
     Private Sub OnTimeChanged(ByVal g As System.Object, ByVal h As System.EventArgs)
         Dim m As New TimeSpan
-        m = CType(lh, DevComponents.Editors.DateTimeEditor).SelectedTime
-        le.TitleText = m.ToString
-        le.Expanded = False
-        [oN].Text = lh.SelectedTime.ToString
-        SettingsStore.bc.budite2 = oL.SelectedTime
-        SettingsStore.bc.budite = lh.SelectedTime
+        m = CType(TimeSelector1, DevComponents.Editors.DateTimeEditor).SelectedTime
+        expandablePanel2.TitleText = m.ToString
+        expandablePanel2.Expanded = False
+        LabelX14.Text = TimeSelector1.SelectedTime.ToString
+        SettingsStore.bc.budite2 = TimeSelector2.SelectedTime
+        SettingsStore.bc.budite = TimeSelector1.SelectedTime
         SettingsStore.bc.Save()
     End Sub
     Private Sub RefreshLayout(ByVal g As System.Object, ByVal h As System.EventArgs)
-        If nm.Value = False Then
-            lj.Enabled = False
-            le.Enabled = False
-            nz.Enabled = False
-            mz.Enabled = False
+        If SwitchButton2.Value = False Then
+            ExpandablePanel5.Enabled = False
+            expandablePanel2.Enabled = False
+            ExpandablePanel6.Enabled = False
+            SwitchButton1.Enabled = False
         Else
-            le.Enabled = True
-            lj.Enabled = True
-            nz.Enabled = True
-            mz.Enabled = True
+            expandablePanel2.Enabled = True
+            ExpandablePanel5.Enabled = True
+            ExpandablePanel6.Enabled = True
+            SwitchButton1.Enabled = True
         End If
         If SettingsStore.bc.hortemno = True Then
             If DateTime.Now.ToLongTimeString = StringLookup.jk("") Or DateTime.Now.ToLongTimeString = StringLookup.jk("") Or DateTime.Now.ToLongTimeString = StringLookup.jk("") Then
@@ -360,29 +360,29 @@ Partial Public NotInheritable Class MainForm
         End If
 
         If Screen.PrimaryScreen.Bounds.Width < Screen.PrimaryScreen.Bounds.Height Then
-            If lG.Expanded = True Or ot.Expanded = True Then
-                nN.Font = FontFactory.r(24, FontStyle.Regular, SettingsStore.bc.srift)
-                lF.Font = FontFactory.r(10, FontStyle.Regular, SettingsStore.bc.srift)
-                nL.Font = FontFactory.r(8, FontStyle.Regular, SettingsStore.bc.srift)
+            If expandablePanel1.Expanded = True Or expandablePanel4.Expanded = True Then
+                LabelX3.Font = FontFactory.r(24, FontStyle.Regular, SettingsStore.bc.srift)
+                LabelX7.Font = FontFactory.r(10, FontStyle.Regular, SettingsStore.bc.srift)
+                LabelX11.Font = FontFactory.r(8, FontStyle.Regular, SettingsStore.bc.srift)
             Else
-                nN.Font = FontFactory.r(70, FontStyle.Regular, SettingsStore.bc.srift)
-                lF.Font = FontFactory.r(14, FontStyle.Regular, SettingsStore.bc.srift)
-                nL.Font = FontFactory.r(14, FontStyle.Regular, SettingsStore.bc.srift)
+                LabelX3.Font = FontFactory.r(70, FontStyle.Regular, SettingsStore.bc.srift)
+                LabelX7.Font = FontFactory.r(14, FontStyle.Regular, SettingsStore.bc.srift)
+                LabelX11.Font = FontFactory.r(14, FontStyle.Regular, SettingsStore.bc.srift)
             End If
         Else
-            If ot.Expanded = False Then ApplyFontsForExpansion(Nothing, Nothing)
-            If lG.Expanded = False Then OnPanelExpandedChanged(Nothing, Nothing)
+            If expandablePanel4.Expanded = False Then ApplyFontsForExpansion(Nothing, Nothing)
+            If expandablePanel1.Expanded = False Then OnPanelExpandedChanged(Nothing, Nothing)
 
         End If
-        If cl.status Like StringLookup.jk("") Then
+        If Player.status Like StringLookup.jk("") Then
             _alarmMuted = True
         Else
             _alarmMuted = False
         End If
-        If [on].Checked = True Then
-            oL.Enabled = True
+        If CheckBoxX10.Checked = True Then
+            TimeSelector2.Enabled = True
         Else
-            oL.Enabled = False
+            TimeSelector2.Enabled = False
         End If
     End Sub
 

@@ -9,46 +9,46 @@ Partial Public NotInheritable Class MainForm
 
     Private Sub PlaySelectedSound(ByVal sender As Object, ByVal e As System.EventArgs)
         PlaybackHelper.cr = 1
-        cl.controls.stop()
-        ns.Enabled = False
-        mL.Image = My.Resources.clock
+        Player.controls.stop()
+        Timer3.Enabled = False
+        PictureBox1.Image = My.Resources.clock
 
 
-        If Not IO.File.Exists(Application.StartupPath + jk("cLPJQ[c") & ny.Text) Then
+        If Not IO.File.Exists(Application.StartupPath + jk("cLPJQ[c") & ComboBoxEx2.Text) Then
             Exit Sub
         End If
-        If mK.Checked = True Then
-            PlaybackHelper.je(_mediaFiles(ny.SelectedIndex), ny.SelectedIndex, 2)
+        If RadioButton1.Checked = True Then
+            PlaybackHelper.je(_mediaFiles(ComboBoxEx2.SelectedIndex), ComboBoxEx2.SelectedIndex, 2)
         End If
-        If mN.Checked = True Then
-            PlaybackHelper.je(_mediaFiles(ny.SelectedIndex), ny.SelectedIndex, 0)
+        If RadioButton2.Checked = True Then
+            PlaybackHelper.je(_mediaFiles(ComboBoxEx2.SelectedIndex), ComboBoxEx2.SelectedIndex, 0)
         End If
 
-        If mM.Checked = True Then
-            PlaybackHelper.je(_mediaFiles(ny.SelectedIndex), ny.SelectedIndex, 1)
+        If RadioButton3.Checked = True Then
+            PlaybackHelper.je(_mediaFiles(ComboBoxEx2.SelectedIndex), ComboBoxEx2.SelectedIndex, 1)
         End If
     End Sub
 
     Private Sub OnStopPlaybackClick(ByVal sender As Object, ByVal e As System.EventArgs)
         PlaybackHelper.jf()
 
-        ns.Enabled = False
+        Timer3.Enabled = False
 
-        mL.Image = My.Resources.clock
+        PictureBox1.Image = My.Resources.clock
     End Sub
 
     Private Sub OnPanelMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ot.Expanded = False
-        lG.Expanded = True
+        expandablePanel4.Expanded = False
+        expandablePanel1.Expanded = True
     End Sub
 
     Private Sub UpdateClockLabel(ByVal sender As Object, ByVal e As System.EventArgs)
-        If nr.Checked = True Then
-            nN.Text = Date.Now.ToLongTimeString
+        If CheckBoxX9.Checked = True Then
+            LabelX3.Text = Date.Now.ToLongTimeString
         End If
 
-        If nr.Checked = False Then
-            nN.Text = Date.Now.ToShortTimeString
+        If CheckBoxX9.Checked = False Then
+            LabelX3.Text = Date.Now.ToShortTimeString
         End If
     End Sub
 
@@ -56,20 +56,20 @@ Partial Public NotInheritable Class MainForm
         Try
 
 
-            If nm.Value = True Then
-                mL.Image = My.Resources.clock
-                ny.Items.Clear()
+            If SwitchButton2.Value = True Then
+                PictureBox1.Image = My.Resources.clock
+                ComboBoxEx2.Items.Clear()
                 _mediaFiles = FileIO.FileSystem.GetFiles(Application.StartupPath + jk("cLPJQ[c"), FileIO.SearchOption.SearchAllSubDirectories, jk(ChrW(21) & ChrW(17) & "RO" & ChrW(12)))
                 For Each c As String In _mediaFiles
 
-                    ny.Items.Add(FileIO.FileSystem.GetName(c))
+                    ComboBoxEx2.Items.Add(FileIO.FileSystem.GetName(c))
 
                 Next
-                ny.SelectedIndex = SettingsStore.bc.sound
+                ComboBoxEx2.SelectedIndex = SettingsStore.bc.sound
             End If
 
-            If nm.Value = False Then
-                mL.Image = My.Resources.alarm_clo_del
+            If SwitchButton2.Value = False Then
+                PictureBox1.Image = My.Resources.alarm_clo_del
             End If
 
 
@@ -80,21 +80,21 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     Private Sub IncreaseSoundVolume(ByVal sender As Object, ByVal e As System.EventArgs)
-        If no.Text < 100 Then
-            no.Text += 5
-            PlaybackHelper.valumsound(no.Text)
+        If TextBoxX1.Text < 100 Then
+            TextBoxX1.Text += 5
+            PlaybackHelper.valumsound(TextBoxX1.Text)
 
         End If
-        SettingsStore.bc.valumsound = no.Text
+        SettingsStore.bc.valumsound = TextBoxX1.Text
         SettingsStore.bc.Save()
     End Sub
 
     Private Sub DecreaseSoundVolume(ByVal sender As Object, ByVal e As System.EventArgs)
-        If no.Text > 0 Then
-            no.Text -= 5
-            PlaybackHelper.valumsound(no.Text)
+        If TextBoxX1.Text > 0 Then
+            TextBoxX1.Text -= 5
+            PlaybackHelper.valumsound(TextBoxX1.Text)
         End If
-        SettingsStore.bc.valumsound = no.Text
+        SettingsStore.bc.valumsound = TextBoxX1.Text
         SettingsStore.bc.Save()
     End Sub
 
@@ -104,19 +104,19 @@ Partial Public NotInheritable Class MainForm
         PlaybackHelper.jf()
 
 
-        cl.controls.stop()
-        ns.Enabled = False
+        Player.controls.stop()
+        Timer3.Enabled = False
 
-        If nm.Value = True Then
-            mL.Image = My.Resources.clock
+        If SwitchButton2.Value = True Then
+            PictureBox1.Image = My.Resources.clock
         End If
-        ms.Enabled = False
-        mt.Image = My.Resources.radio_2_gray
-        mu.Icon = My.Resources.candy_clock
-        If oM.Checked = True Then
+        Timer4.Enabled = False
+        PictureBox2.Image = My.Resources.radio_2_gray
+        NotifyIcon1.Icon = My.Resources.candy_clock
+        If CheckBoxX11.Checked = True Then
             If _cycleIndex = 1 Then
 
-                oz.Enabled = True
+                Timer6.Enabled = True
             End If
 
         End If
@@ -129,15 +129,15 @@ Partial Public NotInheritable Class MainForm
 
 
             PlaybackHelper.jf()
-            cl.controls.stop()
-            ns.Enabled = False
-            mu.Icon = My.Resources.candy_clock
+            Player.controls.stop()
+            Timer3.Enabled = False
+            NotifyIcon1.Icon = My.Resources.candy_clock
             If _alarmToggleStep = 0 Then
 
-                nm.Value = False
+                SwitchButton2.Value = False
             End If
             If _alarmToggleStep = 1 Then
-                nm.Value = True
+                SwitchButton2.Value = True
             End If
             If _alarmToggleStep = 0 Then
                 _alarmToggleStep += 1
@@ -153,18 +153,18 @@ Partial Public NotInheritable Class MainForm
         Static _clockIconStep As Integer = 0
         If _clockIconStep = 0 Then
 
-            mL.Image = My.Resources.clock
-            mu.Icon = My.Resources.candy_clock
+            PictureBox1.Image = My.Resources.clock
+            NotifyIcon1.Icon = My.Resources.candy_clock
             _clockIconStep = 1
         Else
-            mL.Image = Nothing
-            mu.Icon = My.Resources.alarm2
+            PictureBox1.Image = Nothing
+            NotifyIcon1.Icon = My.Resources.alarm2
             _clockIconStep = 0
         End If
 
     End Sub
     Private Sub OnRadioAChecked(ByVal sender As Object, ByVal e As System.EventArgs)
-        If mK.Checked = True Then
+        If RadioButton1.Checked = True Then
             SettingsStore.bc.RadioButton = jk("m^[VP}JKKPQ" & ChrW(14))
 
         End If
@@ -172,7 +172,7 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     Private Sub OnRadioBChecked(ByVal sender As Object, ByVal e As System.EventArgs)
-        If mN.Checked = True Then
+        If RadioButton2.Checked = True Then
             SettingsStore.bc.RadioButton = jk("m^[VP}JKKPQ" & ChrW(13))
 
         End If
@@ -182,7 +182,7 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     Private Sub OnRadioCChecked(ByVal sender As Object, ByVal e As System.EventArgs)
-        If mM.Checked = True Then
+        If RadioButton3.Checked = True Then
             SettingsStore.bc.RadioButton = jk("m^[VP}JKKPQ" & ChrW(12))
 
         End If
@@ -201,8 +201,8 @@ Partial Public NotInheritable Class MainForm
         End If
     End Sub
     Private Sub CleanupAndExit(ByVal sender As Object, ByVal e As System.EventArgs)
-        Me.mu.Visible = False
-        mu.Dispose()
+        Me.NotifyIcon1.Visible = False
+        NotifyIcon1.Dispose()
 
         fr()
         fs()
@@ -237,9 +237,9 @@ Partial Public NotInheritable Class MainForm
             _radioItems.Add(item)
             fr()
 
-            nk.Items.Clear()
+            ComboBoxEx3.Items.Clear()
 
-            nk.Items.AddRange(CType(_radioItems.ToArray(GetType(ListViewItem)), ListViewItem()))
+            ComboBoxEx3.Items.AddRange(CType(_radioItems.ToArray(GetType(ListViewItem)), ListViewItem()))
 
         Catch ex As Exception
         End Try
@@ -249,7 +249,7 @@ Partial Public NotInheritable Class MainForm
         Try
 
 
-            SettingsStore.bc.listrad = nk.SelectedIndex
+            SettingsStore.bc.listrad = ComboBoxEx3.SelectedIndex
             SettingsStore.bc.Save()
         Catch ex As Exception
 
@@ -261,11 +261,11 @@ Partial Public NotInheritable Class MainForm
         Try
 
             PlaybackHelper.jf()
-            Dim ia As ListViewItem = CType(_radioItems.Item(nk.SelectedIndex), ListViewItem)
+            Dim ia As ListViewItem = CType(_radioItems.Item(ComboBoxEx3.SelectedIndex), ListViewItem)
             _currentRadioUrl = ia.SubItems(1).Text
-            cl.URL = _currentRadioUrl
-            cl.controls.play()
-            cl.settings.volume = mU.Text
+            Player.URL = _currentRadioUrl
+            Player.controls.play()
+            Player.settings.volume = TextBoxX2.Text
 
         Catch ex As Exception
 
@@ -273,24 +273,24 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     Private Sub StopRadio(ByVal sender As Object, ByVal e As System.EventArgs)
-        cl.controls.stop()
+        Player.controls.stop()
     End Sub
 
     Private Sub DecreaseRadioVolume(ByVal sender As Object, ByVal e As System.EventArgs)
-        If mU.Text > 0 Then
-            mU.Text -= 5
+        If TextBoxX2.Text > 0 Then
+            TextBoxX2.Text -= 5
         End If
-        cl.settings.volume = mU.Text
-        SettingsStore.bc.valumradio = mU.Text
+        Player.settings.volume = TextBoxX2.Text
+        SettingsStore.bc.valumradio = TextBoxX2.Text
         SettingsStore.bc.Save()
     End Sub
 
     Private Sub IncreaseRadioVolume(ByVal sender As Object, ByVal e As System.EventArgs)
-        If mU.Text < 100 Then
-            mU.Text += 5
+        If TextBoxX2.Text < 100 Then
+            TextBoxX2.Text += 5
         End If
-        cl.settings.volume = mU.Text
-        SettingsStore.bc.valumradio = mU.Text
+        Player.settings.volume = TextBoxX2.Text
+        SettingsStore.bc.valumradio = TextBoxX2.Text
         SettingsStore.bc.Save()
 
     End Sub
@@ -298,7 +298,7 @@ Partial Public NotInheritable Class MainForm
     Private Sub RemoveSelectedRadio(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
-            If nk.Items.Count = 0 Then
+            If ComboBoxEx3.Items.Count = 0 Then
                 MsgBox(jk("ÒØÓÔ×ÕÒÎÐÑÓÆÑÎÐÛÕØãÕÏÕÐÏÚ×"), MsgBoxStyle.Information)
                 Exit Sub
             End If
@@ -308,14 +308,14 @@ Partial Public NotInheritable Class MainForm
             Else
                 Exit Sub
             End If
-            cl.controls.stop()
+            Player.controls.stop()
 
-            Dim lv As ListViewItem = CType(_radioItems.Item(nk.SelectedIndex), ListViewItem)
+            Dim lv As ListViewItem = CType(_radioItems.Item(ComboBoxEx3.SelectedIndex), ListViewItem)
 
             _radioItems.Remove(lv)
 
-            nk.Items.RemoveAt(nk.SelectedIndex)
-            nk.SelectedIndex = 0
+            ComboBoxEx3.Items.RemoveAt(ComboBoxEx3.SelectedIndex)
+            ComboBoxEx3.SelectedIndex = 0
             fr()
         Catch ex As Exception
 
@@ -325,7 +325,7 @@ Partial Public NotInheritable Class MainForm
 #End Region
 
     Private Sub SaveMelodyChoice(ByVal sender As Object, ByVal e As System.EventArgs)
-        SettingsStore.bc.rad_melod = mz.Value
+        SettingsStore.bc.rad_melod = SwitchButton1.Value
         SettingsStore.bc.Save()
     End Sub
 
@@ -335,12 +335,12 @@ Partial Public NotInheritable Class MainForm
                 If _elapsedSeconds = 0 Then
                     _elapsedSeconds = SettingsStore.bc.minsound - 1
                     PlaybackHelper.jf()
-                    cl.controls.stop()
-                    ns.Enabled = False
-                    If nm.Value = True Then
-                        mL.Image = My.Resources.clock
+                    Player.controls.stop()
+                    Timer3.Enabled = False
+                    If SwitchButton2.Value = True Then
+                        PictureBox1.Image = My.Resources.clock
                     End If
-                    snoozeTimer.Enabled = False
+                    Timer5.Enabled = False
                 End If
                 _elapsedSeconds -= 1
             End If
@@ -349,40 +349,40 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     Private Sub DecreaseMinuteSound(ByVal sender As Object, ByVal e As System.EventArgs)
-        If mB.Text > 0 Then
-            mB.Text -= 1
+        If TextBoxX3.Text > 0 Then
+            TextBoxX3.Text -= 1
         End If
 
-        SettingsStore.bc.minsound = mB.Text
+        SettingsStore.bc.minsound = TextBoxX3.Text
         SettingsStore.bc.Save()
     End Sub
 
     Private Sub IncreaseMinuteSound(ByVal sender As Object, ByVal e As System.EventArgs)
-        If mB.Text < 120 Then
-            mB.Text += 1
+        If TextBoxX3.Text < 120 Then
+            TextBoxX3.Text += 1
         End If
 
-        SettingsStore.bc.minsound = mB.Text
+        SettingsStore.bc.minsound = TextBoxX3.Text
         SettingsStore.bc.Save()
     End Sub
 
     Private Sub ImportSoundFile(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
-            mE.Filter = jk("‹Ê—ÊØ‘‰Ñ‰È   (*.mp3)|*.mp3")
+            OpenFileDialog1.Filter = jk("‹Ê—ÊØ‘‰Ñ‰È   (*.mp3)|*.mp3")
 
-            mE.FileName = jk("‘‰Ñ‰È ‰Ë‰ËÂ‰áÞ‰Ê‹Ê")
-            If mE.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
+            OpenFileDialog1.FileName = jk("‘‰Ñ‰È ‰Ë‰ËÂ‰áÞ‰Ê‹Ê")
+            If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
 
-            Dim wav As String = FileIO.FileSystem.GetName(mE.FileName)
+            Dim wav As String = FileIO.FileSystem.GetName(OpenFileDialog1.FileName)
 
-            System.IO.File.Copy(mE.FileName, Application.StartupPath + jk("cLPJQ[c") & wav)
+            System.IO.File.Copy(OpenFileDialog1.FileName, Application.StartupPath + jk("cLPJQ[c") & wav)
 
-            ny.Items.Clear()
+            ComboBoxEx2.Items.Clear()
             _mediaFiles = FileIO.FileSystem.GetFiles(Application.StartupPath + jk("cLPJQ[c"), FileIO.SearchOption.SearchAllSubDirectories, jk(ChrW(21) & ChrW(17) & "RO" & ChrW(12)))
             For Each c As String In _mediaFiles
 
-                ny.Items.Add(FileIO.FileSystem.GetName(c))
+                ComboBoxEx2.Items.Add(FileIO.FileSystem.GetName(c))
             Next
         Catch ex As Exception
         End Try
@@ -391,7 +391,7 @@ Partial Public NotInheritable Class MainForm
     Private Sub DeleteSoundFile(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
-            If ny.Items.Count = 0 Then
+            If ComboBoxEx2.Items.Count = 0 Then
                 MsgBox(jk("‹×ÐÓÐ×ÔÚÕØÐÆëÚØíÎÓÑÊÕÆÊÏ×Ø éÇÎÖ×ÈÎÓëì"), MsgBoxStyle.Information)
                 Exit Sub
             End If
@@ -401,18 +401,18 @@ Partial Public NotInheritable Class MainForm
             End If
 
 
-            If Not IO.File.Exists(Application.StartupPath + jk("cLPJQ[c") & ny.Text) Then
+            If Not IO.File.Exists(Application.StartupPath + jk("cLPJQ[c") & ComboBoxEx2.Text) Then
                 Exit Sub
             End If
 
             PlaybackHelper.jf()
-            IO.File.Delete(Application.StartupPath + jk("cLPJQ[c") & ny.Text)
+            IO.File.Delete(Application.StartupPath + jk("cLPJQ[c") & ComboBoxEx2.Text)
 
-            ny.Items.Clear()
+            ComboBoxEx2.Items.Clear()
             _mediaFiles = FileIO.FileSystem.GetFiles(Application.StartupPath + jk("cLPJQ[c"), FileIO.SearchOption.SearchAllSubDirectories, jk(ChrW(21) & ChrW(17) & "RO" & ChrW(12)))
             For Each c As String In _mediaFiles
 
-                ny.Items.Add(FileIO.FileSystem.GetName(c))
+                ComboBoxEx2.Items.Add(FileIO.FileSystem.GetName(c))
 
             Next
 
@@ -422,7 +422,7 @@ Partial Public NotInheritable Class MainForm
 
     End Sub
     Private Sub ResumePlaybackAndPlay(ByVal sender As Object, ByVal e As System.EventArgs)
-        ms.Enabled = True
+        Timer4.Enabled = True
         PlaySelectedRadio(Nothing, Nothing)
     End Sub
 
@@ -432,10 +432,10 @@ Partial Public NotInheritable Class MainForm
         Static _maxItems As Integer = 0
         If _maxItems = 0 Then
 
-            mt.Image = My.Resources.radio_2_gray
+            PictureBox2.Image = My.Resources.radio_2_gray
             _maxItems = 1
         Else
-            mt.Image = Nothing
+            PictureBox2.Image = Nothing
             _maxItems = 0
         End If
     End Sub
@@ -494,18 +494,18 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     Private Sub SaveHourFormatChoice(ByVal sender As Object, ByVal e As System.EventArgs)
-        SettingsStore.bc.hortemno = oJ.Checked
+        SettingsStore.bc.hortemno = CheckBoxX13.Checked
         SettingsStore.bc.Save()
     End Sub
 
     Private Sub SaveAlarmTime(ByVal sender As Object, ByVal e As System.EventArgs)
-        SettingsStore.bc.budite2 = oL.SelectedTime
+        SettingsStore.bc.budite2 = TimeSelector2.SelectedTime
         SettingsStore.bc.Save()
 
     End Sub
 
     Private Sub SaveAutoStopSetting(ByVal sender As Object, ByVal e As System.EventArgs)
-        SettingsStore.bc.pjtmin = oM.Checked
+        SettingsStore.bc.pjtmin = CheckBoxX11.Checked
         SettingsStore.bc.Save()
 
     End Sub
@@ -517,7 +517,7 @@ Partial Public NotInheritable Class MainForm
 
                 _autoStopCounter = 4
                 RestartCountdown()
-                oz.Enabled = False
+                Timer6.Enabled = False
                 _cycleIndex = 0
             End If
 
@@ -530,24 +530,24 @@ Partial Public NotInheritable Class MainForm
 
     Private Sub ToggleFirstAlarmSlot(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            oB.BackColor = Color.Purple
-            oD.BackColor = Color.Black
-            [oF].BackColor = Color.Black
-            oC.BackColor = Color.Black
+            LabelX15.BackColor = Color.Purple
+            LabelX16.BackColor = Color.Black
+            LabelX17.BackColor = Color.Black
+            LabelX18.BackColor = Color.Black
             Static _firstSlotStep As Integer
             If _firstSlotStep = 0 Then
-                _fileName = oB.Text
-                oA.Enabled = True
-                ot.Expanded = False
-                lG.Expanded = False
+                _fileName = LabelX15.Text
+                Timer7.Enabled = True
+                expandablePanel4.Expanded = False
+                expandablePanel1.Expanded = False
             End If
 
             If _firstSlotStep = 1 Then
 
-                oA.Enabled = False
+                Timer7.Enabled = False
 
-                oy.Text = jk("")
-                oB.BackColor = Color.Black
+                LabelX19.Text = jk("")
+                LabelX15.BackColor = Color.Black
             End If
 
             If _firstSlotStep = 0 Then
@@ -569,7 +569,7 @@ Partial Public NotInheritable Class MainForm
             Dim st3 As TimeSpan = st2 - st
 
             _fileName = st3.ToString()
-            oy.Text = _fileName
+            LabelX19.Text = _fileName
 
             Dim st4 As TimeSpan = TimeSpan.Parse(jk("ÆÆ‰ÆÆ‰ÆÆ"))
             If st4 = st3 Then
@@ -577,17 +577,17 @@ Partial Public NotInheritable Class MainForm
 
                 If _alarmMuted = False Then
 
-                    PlaybackHelper.je(_mediaFiles(ny.SelectedIndex), ny.SelectedIndex, 2)
+                    PlaybackHelper.je(_mediaFiles(ComboBoxEx2.SelectedIndex), ComboBoxEx2.SelectedIndex, 2)
                 End If
-                oB.BackColor = Color.Black
-                oD.BackColor = Color.Black
-                [oF].BackColor = Color.Black
-                oC.BackColor = Color.Black
+                LabelX15.BackColor = Color.Black
+                LabelX16.BackColor = Color.Black
+                LabelX17.BackColor = Color.Black
+                LabelX18.BackColor = Color.Black
 
-                oA.Enabled = False
+                Timer7.Enabled = False
 
 
-                cl.controls.stop()
+                Player.controls.stop()
 
                 _alarmMuted = False
             End If
@@ -598,30 +598,30 @@ Partial Public NotInheritable Class MainForm
 
     Private Sub ToggleSecondAlarmSlot(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            oD.BackColor = Color.Purple
+            LabelX16.BackColor = Color.Purple
 
-            oB.BackColor = Color.Black
+            LabelX15.BackColor = Color.Black
 
-            [oF].BackColor = Color.Black
+            LabelX17.BackColor = Color.Black
 
             Static _secondSlotStep As Integer
 
             If _secondSlotStep = 0 Then
 
-                _fileName = oD.Text
+                _fileName = LabelX16.Text
 
-                oA.Enabled = True
+                Timer7.Enabled = True
 
-                ot.Expanded = False
-                lG.Expanded = False
+                expandablePanel4.Expanded = False
+                expandablePanel1.Expanded = False
             End If
 
             If _secondSlotStep = 1 Then
 
 
-                oA.Enabled = False
-                oy.Text = jk("")
-                oD.BackColor = Color.Black
+                Timer7.Enabled = False
+                LabelX19.Text = jk("")
+                LabelX16.BackColor = Color.Black
             End If
 
 

@@ -3,16 +3,16 @@ Partial Public NotInheritable Class MainForm
 
     Private Sub RefreshDisplay(page As Integer)
         Try
-            Select Case oa.Text
+            Select Case ComboBox1.Text
                 Case StringLookup.jk("")
-                    nL.Text = StringLookup.jk("")
-                    [of].Text = StringLookup.jk("")
-                    od.Text = StringLookup.jk("")
-                    og.Text = StringLookup.jk("")
-                    nS.Text = StringLookup.jk("")
-                    nU.Text = StringLookup.jk("")
-                    nW.Text = StringLookup.jk("")
-                    nK.Enabled = False
+                    LabelX11.Text = StringLookup.jk("")
+                    LabelX21.Text = StringLookup.jk("")
+                    LabelX23.Text = StringLookup.jk("")
+                    LabelX25.Text = StringLookup.jk("")
+                    LabelX27.Text = StringLookup.jk("")
+                    LabelX29.Text = StringLookup.jk("")
+                    LabelX31.Text = StringLookup.jk("")
+                    PictureBox3.Enabled = False
                 Case StringLookup.jk("")
                     LoadXmlEntry(StringLookup.jk(""), page)
                 Case StringLookup.jk("")
@@ -115,7 +115,7 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     Private Sub OnSoundSelectionChanged(sender As Object, e As EventArgs)
-        SettingsStore.bc.sound = ny.SelectedIndex
+        SettingsStore.bc.sound = ComboBoxEx2.SelectedIndex
         SettingsStore.bc.Save()
     End Sub
 
