@@ -274,8 +274,14 @@ Partial Public NotInheritable Class MainForm
 
     End Sub
     Private Sub ApplyFontsForExpansion(ByVal g As System.Object, ByVal h As DevComponents.DotNetBar.ExpandedChangeEventArgs)
+        ApplyFontsForExpansion(expandablePanel1.Expanded)
+    End Sub
+    Private Sub OnPanelExpandedChanged(ByVal g As System.Object, ByVal h As DevComponents.DotNetBar.ExpandedChangeEventArgs)
+        ApplyFontsForExpansion(expandablePanel4.Expanded)
+    End Sub
+    Private Sub ApplyFontsForExpansion(ByVal expanded As Boolean)
         Try
-            If expandablePanel1.Expanded Then
+            If expanded Then
                 Select Case SettingsStore.bc.srift
                     Case 0
                         LabelX3.Font = FontFactory.r(90, FontStyle.Regular, SettingsStore.bc.srift)

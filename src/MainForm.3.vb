@@ -315,8 +315,8 @@ Partial Public NotInheritable Class MainForm
             _radioItems.Remove(lv)
 
             ComboBoxEx3.Items.RemoveAt(ComboBoxEx3.SelectedIndex)
-            ComboBoxEx3.SelectedIndex = 0
             fr()
+            ComboBoxEx3.SelectedIndex = 0
         Catch ex As Exception
 
         End Try

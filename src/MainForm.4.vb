@@ -136,6 +136,82 @@ Partial Public NotInheritable Class MainForm
 
     End Sub
 
+    Friend Shared ReadOnly StationsFile As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "stations.txt")
+
+    Private Sub MainForm_Load(sender As Object, e As EventArgs)
+        _singleInstanceMutex = New Threading.Mutex(False, "___zalroto")
+        If Not _singleInstanceMutex.WaitOne(0) Then End
+        _radioItems = New ArrayList()
+        If IO.File.Exists(StationsFile) Then
+            For Each line As String In IO.File.ReadAllLines(StationsFile)
+                Dim station As String() = line.Split(ControlChars.Tab)
+                AddRadioItem(station(0), station(1))
+            Next
+        End If
+        ComboBoxEx3.SelectedIndex = Math.Min(SettingsStore.bc.listrad, ComboBoxEx3.Items.Count - 1)
+        ' Each control saves its setting when set, so every setting is read before the control that saves it changes it.
+        TimeSelector2.SelectedTime = SettingsStore.bc.budite2
+        TimeSelector1.SelectedTime = SettingsStore.bc.budite
+        ColorPalettePicker1.SelectedColor = SettingsStore.bc.colors
+        TextBoxX3.Text = SettingsStore.bc.minsound
+        TextBoxX1.Text = SettingsStore.bc.valumsound
+        PlaybackHelper.valumsound(SettingsStore.bc.valumsound)
+        TextBoxX2.Text = SettingsStore.bc.valumradio
+        Player.settings.volume = SettingsStore.bc.valumradio
+        CheckBoxX13.Checked = SettingsStore.bc.hortemno
+        CheckBoxX11.Checked = SettingsStore.bc.pjtmin
+        SwitchButton1.Value = SettingsStore.bc.rad_melod
+        Select Case SettingsStore.bc.RadioButton
+            Case StringLookup.jk("m^[VP}JKKPQ" & ChrW(13))
+                RadioButton2.Checked = True
+            Case StringLookup.jk("m^[VP}JKKPQ" & ChrW(12))
+                RadioButton3.Checked = True
+            Case Else
+                RadioButton1.Checked = True
+        End Select
+        LoadSoundFiles(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the stations, a name and a URL a line, to the file beside the program.
+    ''' </summary>
+    Private Sub fr()
+        Dim lines As New List(Of String)
+        For Each item As ListViewItem In _radioItems
+            lines.Add(item.Text & ControlChars.Tab & item.SubItems(1).Text)
+        Next
+        IO.File.WriteAllLines(StationsFile, lines)
+    End Sub
+
+    ''' <summary>
+    ''' Stops the melody and the radio.
+    ''' </summary>
+    Private Sub fs()
+        PlaybackHelper.jf()
+        Player.controls.stop()
+    End Sub
+
+    Private Sub fq()
+        _singleInstanceMutex.ReleaseMutex()
+    End Sub
+
+    ''' <summary>
+    ''' Fills the display fields from the page-th entry of the XML document at source, a field an element.
+    ''' </summary>
+    Private Sub LoadXmlEntry(ByVal source As String, ByVal page As Integer)
+        Dim document As New Xml.XmlDocument()
+        document.Load(source)
+        Dim fields As Xml.XmlNodeList = document.DocumentElement.ChildNodes(page - 1).ChildNodes
+        LabelX11.Text = fields(0).InnerText
+        LabelX21.Text = fields(1).InnerText
+        LabelX23.Text = fields(2).InnerText
+        LabelX25.Text = fields(3).InnerText
+        LabelX27.Text = fields(4).InnerText
+        LabelX29.Text = fields(5).InnerText
+        LabelX31.Text = fields(6).InnerText
+        PictureBox3.Enabled = True
+    End Sub
+
 End Class
 
 Friend NotInheritable Class ValueHolder
