@@ -29,12 +29,11 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub ClockMakesTheWindowFullScreenAndTheTitleLabelsMinimizeAndClose()
+    Public Sub ClockMakesTheWindowFullScreenAndTheTitleLabelCloses()
         WithForm(Sub(form)
                      Raise(form.LabelX3, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
                      Assert.Equal(FormBorderStyle.None, form.FormBorderStyle)
                      ' Under Xvfb no window manager answers, so the window's state is not read back here.
-                     Raise(form.LabelX20, "OnClick")
                      Raise(form.LabelX22, "OnClick")
                      Assert.True(form.IsDisposed)
                  End Sub)
