@@ -213,7 +213,7 @@ Partial Public NotInheritable Class MainForm
     Private _cycleIndex As Integer
     Private _alertPending As Boolean
     Private _alarmMuted As Boolean
-    Private _autoStopCounter As Integer
+    Private _autoStopCounter As Integer = 3
     Private _fileName As String
     Private _countdown As Integer
     Private _countdown2 As Integer

@@ -113,16 +113,13 @@ Public Class AlarmTests
                      RingNow(form)
                      form.ButtonX15.PerformClick()
                      Assert.True(form.Timer6.Enabled)
-                     Raise(form.Timer6, "OnTick")
-                     Assert.True(form.Timer3.Enabled)
-                     Assert.False(form.Timer6.Enabled)
-                     form.ButtonX15.PerformClick()
                      For i As Integer = 1 To 3
                          Raise(form.Timer6, "OnTick")
                      Next
                      Assert.False(form.Timer3.Enabled)
                      Raise(form.Timer6, "OnTick")
                      Assert.True(form.Timer3.Enabled)
+                     Assert.False(form.Timer6.Enabled)
                  End Sub)
     End Sub
 
