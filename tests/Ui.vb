@@ -76,7 +76,7 @@ Friend Module Ui
     ''' </summary>
     Friend Sub AddStation(ByVal form As MainForm, ByVal name As String, ByVal url As String)
         form.ButtonX10.PerformClick()
-        Dim dialog As F = ___zalroto.My.MyProject.Forms.F
+        Dim dialog As AddStationForm = ___zalroto.My.MyProject.Forms.AddStationForm
         dialog.NameBox.Text = name
         dialog.UrlBox.Text = url
         dialog.OkButton.PerformClick()

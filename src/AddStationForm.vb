@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The add-station dialog: hands a station's name and URL to the running main form.
 ''' </summary>
-Public Class F
+Public Class AddStationForm
     Inherits System.Windows.Forms.Form
 
     Friend ReadOnly NameBox As New TextBox With {.Location = New Point(12, 12), .Width = 300}

@@ -222,7 +222,7 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     Private Sub ShowSettingsForm(ByVal sender As Object, ByVal e As System.EventArgs)
-        F.Show()
+        AddStationForm.Show()
     End Sub
 
 #End Region
