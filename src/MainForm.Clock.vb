@@ -325,7 +325,7 @@ Partial Public NotInheritable Class MainForm
         End Try
     End Sub
     Private Sub OnColorChanged(ByVal g As System.Object, ByVal h As System.EventArgs)
-        _displayColor = CType(ColorPalettePicker1, DevComponents.DotNetBar.ColorPickerDropDown).SelectedColor
+        _displayColor = ColorPalettePicker1.SelectedColor
         LabelX3.ForeColor = _displayColor
         LabelX7.ForeColor = _displayColor
         LabelX9.ForeColor = _displayColor

@@ -141,7 +141,7 @@ Partial Public NotInheritable Class MainForm
         Me.ButtonX8 = New DevComponents.DotNetBar.ButtonX()
         Me.TextBoxX2 = New DevComponents.DotNetBar.Controls.TextBoxX()
         Me.ButtonX9 = New DevComponents.DotNetBar.ButtonX()
-        Me.ColorPalettePicker1 = New ActiproSoftware.WinUICore.ColorPalettePicker()
+        Me.ColorPalettePicker1 = New DevComponents.DotNetBar.ColorPickerDropDown()
         Me.CheckBoxX9 = New DevComponents.DotNetBar.Controls.CheckBoxX()
         Me.CheckBoxX13 = New DevComponents.DotNetBar.Controls.CheckBoxX()
         Me.ButtonX16 = New DevComponents.DotNetBar.ButtonX()

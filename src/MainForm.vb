@@ -38,7 +38,7 @@ Partial Public NotInheritable Class MainForm
 
     Friend WithEvents ComboItem10 As DevComponents.Editors.ComboItem
     Friend WithEvents LabelX5 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents ColorPalettePicker1 As ActiproSoftware.WinUICore.ColorPalettePicker
+    Friend WithEvents ColorPalettePicker1 As DevComponents.DotNetBar.ColorPickerDropDown
 
     Friend WithEvents expandablePanel2 As DevComponents.DotNetBar.ExpandablePanel
     Friend WithEvents TimeSelector1 As DevComponents.Editors.DateTimeAdv.TimeSelector
