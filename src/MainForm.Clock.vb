@@ -334,9 +334,7 @@ Partial Public NotInheritable Class MainForm
         SettingsStore.bc.Save()
     End Sub
     Private Sub OnTimeChanged(ByVal g As System.Object, ByVal h As System.EventArgs)
-        Dim m As New TimeSpan
-        m = CType(TimeSelector1, DevComponents.Editors.DateTimeEditor).SelectedTime
-        expandablePanel2.TitleText = m.ToString
+        expandablePanel2.TitleText = TimeSelector1.SelectedTime.ToString
         expandablePanel2.Expanded = False
         LabelX14.Text = TimeSelector1.SelectedTime.ToString
         SettingsStore.bc.budite2 = TimeSelector2.SelectedTime

@@ -162,8 +162,12 @@ Namespace DevComponents.Editors
     Public Class ComboItem
     End Class
 
+End Namespace
+
+Namespace DevComponents.Editors.DateTimeAdv
+
     ''' <summary>A time of day editor: SelectedTime is the time shown, in whole seconds.</summary>
-    Public Class DateTimeEditor
+    Public Class TimeSelector
         Inherits DateTimePicker
 
         Public Event SelectedTimeChanged As EventHandler
@@ -187,14 +191,6 @@ Namespace DevComponents.Editors
             MyBase.OnValueChanged(e)
             RaiseEvent SelectedTimeChanged(Me, e)
         End Sub
-    End Class
-
-End Namespace
-
-Namespace DevComponents.Editors.DateTimeAdv
-
-    Public Class TimeSelector
-        Inherits DevComponents.Editors.DateTimeEditor
     End Class
 
 End Namespace
