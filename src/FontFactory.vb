@@ -6,7 +6,7 @@ Public Module FontFactory
     Private ReadOnly Families As String() = {"Microsoft Sans Serif", "Arial", "Tahoma", "Verdana", "Courier New", "Times New Roman",
                                              "Georgia", "Trebuchet MS", "Segoe UI", "Impact", "Consolas"}
 
-    Public Function r(ByVal size As Single, ByVal style As FontStyle, ByVal index As Integer) As Font
+    Public Function Create(ByVal size As Single, ByVal style As FontStyle, ByVal index As Integer) As Font
         Return New Font(Families(index), size, style)
     End Function
 

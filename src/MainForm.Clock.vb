@@ -229,7 +229,7 @@ Partial Public NotInheritable Class MainForm
             If CheckBoxX9.Checked = False Then
                 LabelX3.Text = DateAndTime.Now.ToShortTimeString
             End If
-            LabelX8.Text = PlaybackHelper.g
+            LabelX8.Text = PlaybackHelper.Status
 
             LabelX9.Text = Player.status
         Catch ex As Exception
@@ -241,11 +241,11 @@ Partial Public NotInheritable Class MainForm
     End Sub
     Private Sub RestartCountdown()
         Try
-            PlaybackHelper.jf()
+            PlaybackHelper.StopMelody()
             Player.controls.stop()
             If CheckBoxX1.Checked = True Then
                 PlaySelectedSound(Nothing, Nothing)
-                PlaybackHelper.cr = 0
+                PlaybackHelper.KeepPlaying = 0
             Else
                 If SwitchButton1.Value = False Then
                     PlaySelectedSound(Nothing, Nothing)
@@ -282,43 +282,43 @@ Partial Public NotInheritable Class MainForm
     Private Sub ApplyFontsForExpansion(ByVal expanded As Boolean)
         Try
             If expanded Then
-                Select Case SettingsStore.bc.srift
+                Select Case SettingsStore.Default.srift
                     Case 0
-                        LabelX3.Font = FontFactory.r(90, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.Create(90, FontStyle.Regular, SettingsStore.Default.srift)
                     Case 2
-                        LabelX3.Font = FontFactory.r(90, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.Create(90, FontStyle.Regular, SettingsStore.Default.srift)
                     Case 4
-                        LabelX3.Font = FontFactory.r(90, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.Create(90, FontStyle.Regular, SettingsStore.Default.srift)
                     Case 8
-                        LabelX3.Font = FontFactory.r(80, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.Create(80, FontStyle.Regular, SettingsStore.Default.srift)
                     Case 9
-                        LabelX3.Font = FontFactory.r(70, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.Create(70, FontStyle.Regular, SettingsStore.Default.srift)
                     Case 10
-                        LabelX3.Font = FontFactory.r(70, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.Create(70, FontStyle.Regular, SettingsStore.Default.srift)
                     Case Else
-                        LabelX3.Font = FontFactory.r(90, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.Create(90, FontStyle.Regular, SettingsStore.Default.srift)
 
                 End Select
-                LabelX7.Font = FontFactory.r(18, FontStyle.Regular, SettingsStore.bc.srift)
-                LabelX11.Font = FontFactory.r(12, FontStyle.Regular, SettingsStore.bc.srift)
+                LabelX7.Font = FontFactory.Create(18, FontStyle.Regular, SettingsStore.Default.srift)
+                LabelX11.Font = FontFactory.Create(12, FontStyle.Regular, SettingsStore.Default.srift)
 
             Else
-                Select Case SettingsStore.bc.srift
+                Select Case SettingsStore.Default.srift
                     Case 2
-                        LabelX3.Font = FontFactory.r(130, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.Create(130, FontStyle.Regular, SettingsStore.Default.srift)
                     Case 4
-                        LabelX3.Font = FontFactory.r(190, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.Create(190, FontStyle.Regular, SettingsStore.Default.srift)
                     Case 8
-                        LabelX3.Font = FontFactory.r(140, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.Create(140, FontStyle.Regular, SettingsStore.Default.srift)
                     Case 9
-                        LabelX3.Font = FontFactory.r(110, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.Create(110, FontStyle.Regular, SettingsStore.Default.srift)
                     Case 10
-                        LabelX3.Font = FontFactory.r(140, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.Create(140, FontStyle.Regular, SettingsStore.Default.srift)
                     Case Else
-                        LabelX3.Font = FontFactory.r(140, FontStyle.Regular, SettingsStore.bc.srift)
+                        LabelX3.Font = FontFactory.Create(140, FontStyle.Regular, SettingsStore.Default.srift)
                 End Select
-                LabelX7.Font = FontFactory.r(24, FontStyle.Regular, SettingsStore.bc.srift)
-                LabelX11.Font = FontFactory.r(16, FontStyle.Regular, SettingsStore.bc.srift)
+                LabelX7.Font = FontFactory.Create(24, FontStyle.Regular, SettingsStore.Default.srift)
+                LabelX11.Font = FontFactory.Create(16, FontStyle.Regular, SettingsStore.Default.srift)
             End If
         Catch ex As Exception
 
@@ -330,16 +330,16 @@ Partial Public NotInheritable Class MainForm
         LabelX7.ForeColor = _displayColor
         LabelX9.ForeColor = _displayColor
         LabelX11.ForeColor = _displayColor
-        SettingsStore.bc.colors = _displayColor
-        SettingsStore.bc.Save()
+        SettingsStore.Default.colors = _displayColor
+        SettingsStore.Default.Save()
     End Sub
     Private Sub OnTimeChanged(ByVal g As System.Object, ByVal h As System.EventArgs)
         expandablePanel2.TitleText = TimeSelector1.SelectedTime.ToString
         expandablePanel2.Expanded = False
         LabelX14.Text = TimeSelector1.SelectedTime.ToString
-        SettingsStore.bc.budite2 = TimeSelector2.SelectedTime
-        SettingsStore.bc.budite = TimeSelector1.SelectedTime
-        SettingsStore.bc.Save()
+        SettingsStore.Default.budite2 = TimeSelector2.SelectedTime
+        SettingsStore.Default.budite = TimeSelector1.SelectedTime
+        SettingsStore.Default.Save()
     End Sub
     Private Sub RefreshLayout(ByVal g As System.Object, ByVal h As System.EventArgs)
         If SwitchButton2.Value = False Then
@@ -353,7 +353,7 @@ Partial Public NotInheritable Class MainForm
             ExpandablePanel6.Enabled = True
             SwitchButton1.Enabled = True
         End If
-        If SettingsStore.bc.hortemno = True Then
+        If SettingsStore.Default.hortemno = True Then
             If DateTime.Now.ToLongTimeString = StringLookup.jk("") Or DateTime.Now.ToLongTimeString = StringLookup.jk("") Or DateTime.Now.ToLongTimeString = StringLookup.jk("") Then
                 If WindowState.ToString = StringLookup.jk("r^GVRVEZ[") Or WindowState.ToString = StringLookup.jk("qPMR^S") Then
                     _alarmState = 1
@@ -365,13 +365,13 @@ Partial Public NotInheritable Class MainForm
 
         If Screen.PrimaryScreen.Bounds.Width < Screen.PrimaryScreen.Bounds.Height Then
             If expandablePanel1.Expanded = True Or expandablePanel4.Expanded = True Then
-                LabelX3.Font = FontFactory.r(24, FontStyle.Regular, SettingsStore.bc.srift)
-                LabelX7.Font = FontFactory.r(10, FontStyle.Regular, SettingsStore.bc.srift)
-                LabelX11.Font = FontFactory.r(8, FontStyle.Regular, SettingsStore.bc.srift)
+                LabelX3.Font = FontFactory.Create(24, FontStyle.Regular, SettingsStore.Default.srift)
+                LabelX7.Font = FontFactory.Create(10, FontStyle.Regular, SettingsStore.Default.srift)
+                LabelX11.Font = FontFactory.Create(8, FontStyle.Regular, SettingsStore.Default.srift)
             Else
-                LabelX3.Font = FontFactory.r(70, FontStyle.Regular, SettingsStore.bc.srift)
-                LabelX7.Font = FontFactory.r(14, FontStyle.Regular, SettingsStore.bc.srift)
-                LabelX11.Font = FontFactory.r(14, FontStyle.Regular, SettingsStore.bc.srift)
+                LabelX3.Font = FontFactory.Create(70, FontStyle.Regular, SettingsStore.Default.srift)
+                LabelX7.Font = FontFactory.Create(14, FontStyle.Regular, SettingsStore.Default.srift)
+                LabelX11.Font = FontFactory.Create(14, FontStyle.Regular, SettingsStore.Default.srift)
             End If
         Else
             If expandablePanel4.Expanded = False Then ApplyFontsForExpansion(Nothing, Nothing)

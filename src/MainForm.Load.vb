@@ -115,8 +115,8 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     Private Sub OnSoundSelectionChanged(sender As Object, e As EventArgs)
-        SettingsStore.bc.sound = ComboBoxEx2.SelectedIndex
-        SettingsStore.bc.Save()
+        SettingsStore.Default.sound = ComboBoxEx2.SelectedIndex
+        SettingsStore.Default.Save()
     End Sub
 
     Private Sub OnCycleTick(sender As Object, e As EventArgs)
@@ -148,20 +148,20 @@ Partial Public NotInheritable Class MainForm
                 AddRadioItem(station(0), station(1))
             Next
         End If
-        ComboBoxEx3.SelectedIndex = Math.Min(SettingsStore.bc.listrad, ComboBoxEx3.Items.Count - 1)
+        ComboBoxEx3.SelectedIndex = Math.Min(SettingsStore.Default.listrad, ComboBoxEx3.Items.Count - 1)
         ' Each control saves its setting when set, so every setting is read before the control that saves it changes it.
-        TimeSelector2.SelectedTime = SettingsStore.bc.budite2
-        TimeSelector1.SelectedTime = SettingsStore.bc.budite
-        ColorPalettePicker1.SelectedColor = SettingsStore.bc.colors
-        TextBoxX3.Text = SettingsStore.bc.minsound
-        TextBoxX1.Text = SettingsStore.bc.valumsound
-        PlaybackHelper.valumsound(SettingsStore.bc.valumsound)
-        TextBoxX2.Text = SettingsStore.bc.valumradio
-        Player.settings.volume = SettingsStore.bc.valumradio
-        CheckBoxX13.Checked = SettingsStore.bc.hortemno
-        CheckBoxX11.Checked = SettingsStore.bc.pjtmin
-        SwitchButton1.Value = SettingsStore.bc.rad_melod
-        Select Case SettingsStore.bc.RadioButton
+        TimeSelector2.SelectedTime = SettingsStore.Default.budite2
+        TimeSelector1.SelectedTime = SettingsStore.Default.budite
+        ColorPalettePicker1.SelectedColor = SettingsStore.Default.colors
+        TextBoxX3.Text = SettingsStore.Default.minsound
+        TextBoxX1.Text = SettingsStore.Default.valumsound
+        PlaybackHelper.SetVolume(SettingsStore.Default.valumsound)
+        TextBoxX2.Text = SettingsStore.Default.valumradio
+        Player.settings.volume = SettingsStore.Default.valumradio
+        CheckBoxX13.Checked = SettingsStore.Default.hortemno
+        CheckBoxX11.Checked = SettingsStore.Default.pjtmin
+        SwitchButton1.Value = SettingsStore.Default.rad_melod
+        Select Case SettingsStore.Default.RadioButton
             Case StringLookup.jk("m^[VP}JKKPQ" & ChrW(13))
                 RadioButton2.Checked = True
             Case StringLookup.jk("m^[VP}JKKPQ" & ChrW(12))
@@ -175,7 +175,7 @@ Partial Public NotInheritable Class MainForm
     ''' <summary>
     ''' Writes the stations, a name and a URL a line, to the file beside the program.
     ''' </summary>
-    Private Sub fr()
+    Private Sub SaveStations()
         Dim lines As New List(Of String)
         For Each item As ListViewItem In _radioItems
             lines.Add(item.Text & ControlChars.Tab & item.SubItems(1).Text)
@@ -186,12 +186,12 @@ Partial Public NotInheritable Class MainForm
     ''' <summary>
     ''' Stops the melody and the radio.
     ''' </summary>
-    Private Sub fs()
-        PlaybackHelper.jf()
+    Private Sub StopPlayers()
+        PlaybackHelper.StopMelody()
         Player.controls.stop()
     End Sub
 
-    Private Sub fq()
+    Private Sub ReleaseSingleInstance()
         _singleInstanceMutex.ReleaseMutex()
     End Sub
 

@@ -8,7 +8,7 @@ Partial Public NotInheritable Class MainForm
 #Region "  Settings and view mode  "
 
     Private Sub PlaySelectedSound(ByVal sender As Object, ByVal e As System.EventArgs)
-        PlaybackHelper.cr = 1
+        PlaybackHelper.KeepPlaying = 1
         Player.controls.stop()
         Timer3.Enabled = False
         PictureBox1.Image = My.Resources.clock
@@ -18,19 +18,19 @@ Partial Public NotInheritable Class MainForm
             Exit Sub
         End If
         If RadioButton1.Checked = True Then
-            PlaybackHelper.je(_mediaFiles(ComboBoxEx2.SelectedIndex), ComboBoxEx2.SelectedIndex, 2)
+            PlaybackHelper.PlayMelody(_mediaFiles(ComboBoxEx2.SelectedIndex), ComboBoxEx2.SelectedIndex, 2)
         End If
         If RadioButton2.Checked = True Then
-            PlaybackHelper.je(_mediaFiles(ComboBoxEx2.SelectedIndex), ComboBoxEx2.SelectedIndex, 0)
+            PlaybackHelper.PlayMelody(_mediaFiles(ComboBoxEx2.SelectedIndex), ComboBoxEx2.SelectedIndex, 0)
         End If
 
         If RadioButton3.Checked = True Then
-            PlaybackHelper.je(_mediaFiles(ComboBoxEx2.SelectedIndex), ComboBoxEx2.SelectedIndex, 1)
+            PlaybackHelper.PlayMelody(_mediaFiles(ComboBoxEx2.SelectedIndex), ComboBoxEx2.SelectedIndex, 1)
         End If
     End Sub
 
     Private Sub OnStopPlaybackClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        PlaybackHelper.jf()
+        PlaybackHelper.StopMelody()
 
         Timer3.Enabled = False
 
@@ -65,7 +65,7 @@ Partial Public NotInheritable Class MainForm
                     ComboBoxEx2.Items.Add(FileIO.FileSystem.GetName(c))
 
                 Next
-                ComboBoxEx2.SelectedIndex = SettingsStore.bc.sound
+                ComboBoxEx2.SelectedIndex = SettingsStore.Default.sound
             End If
 
             If SwitchButton2.Value = False Then
@@ -82,26 +82,26 @@ Partial Public NotInheritable Class MainForm
     Private Sub IncreaseSoundVolume(ByVal sender As Object, ByVal e As System.EventArgs)
         If TextBoxX1.Text < 100 Then
             TextBoxX1.Text += 5
-            PlaybackHelper.valumsound(TextBoxX1.Text)
+            PlaybackHelper.SetVolume(TextBoxX1.Text)
 
         End If
-        SettingsStore.bc.valumsound = TextBoxX1.Text
-        SettingsStore.bc.Save()
+        SettingsStore.Default.valumsound = TextBoxX1.Text
+        SettingsStore.Default.Save()
     End Sub
 
     Private Sub DecreaseSoundVolume(ByVal sender As Object, ByVal e As System.EventArgs)
         If TextBoxX1.Text > 0 Then
             TextBoxX1.Text -= 5
-            PlaybackHelper.valumsound(TextBoxX1.Text)
+            PlaybackHelper.SetVolume(TextBoxX1.Text)
         End If
-        SettingsStore.bc.valumsound = TextBoxX1.Text
-        SettingsStore.bc.Save()
+        SettingsStore.Default.valumsound = TextBoxX1.Text
+        SettingsStore.Default.Save()
     End Sub
 
     Private Sub OnResetClick(ByVal sender As Object, ByVal e As System.EventArgs)
 
 
-        PlaybackHelper.jf()
+        PlaybackHelper.StopMelody()
 
 
         Player.controls.stop()
@@ -128,7 +128,7 @@ Partial Public NotInheritable Class MainForm
         Try
 
 
-            PlaybackHelper.jf()
+            PlaybackHelper.StopMelody()
             Player.controls.stop()
             Timer3.Enabled = False
             NotifyIcon1.Icon = My.Resources.candy_clock
@@ -165,30 +165,30 @@ Partial Public NotInheritable Class MainForm
     End Sub
     Private Sub OnRadioAChecked(ByVal sender As Object, ByVal e As System.EventArgs)
         If RadioButton1.Checked = True Then
-            SettingsStore.bc.RadioButton = jk("m^[VP}JKKPQ" & ChrW(14))
+            SettingsStore.Default.RadioButton = jk("m^[VP}JKKPQ" & ChrW(14))
 
         End If
-        SettingsStore.bc.Save()
+        SettingsStore.Default.Save()
     End Sub
 
     Private Sub OnRadioBChecked(ByVal sender As Object, ByVal e As System.EventArgs)
         If RadioButton2.Checked = True Then
-            SettingsStore.bc.RadioButton = jk("m^[VP}JKKPQ" & ChrW(13))
+            SettingsStore.Default.RadioButton = jk("m^[VP}JKKPQ" & ChrW(13))
 
         End If
 
-        SettingsStore.bc.Save()
+        SettingsStore.Default.Save()
 
     End Sub
 
     Private Sub OnRadioCChecked(ByVal sender As Object, ByVal e As System.EventArgs)
         If RadioButton3.Checked = True Then
-            SettingsStore.bc.RadioButton = jk("m^[VP}JKKPQ" & ChrW(12))
+            SettingsStore.Default.RadioButton = jk("m^[VP}JKKPQ" & ChrW(12))
 
         End If
 
 
-        SettingsStore.bc.Save()
+        SettingsStore.Default.Save()
     End Sub
 
 
@@ -204,8 +204,8 @@ Partial Public NotInheritable Class MainForm
         Me.NotifyIcon1.Visible = False
         NotifyIcon1.Dispose()
 
-        fr()
-        fs()
+        SaveStations()
+        StopPlayers()
 
         If _alarmState = 1 Then
             _alarmState = 70
@@ -213,7 +213,7 @@ Partial Public NotInheritable Class MainForm
             InvokeWmiStatusMethod(_alarmState)
         End If
 
-        fq()
+        ReleaseSingleInstance()
 
         Me.Dispose()
 
@@ -235,7 +235,7 @@ Partial Public NotInheritable Class MainForm
 
 
             _radioItems.Add(item)
-            fr()
+            SaveStations()
 
             ComboBoxEx3.Items.Clear()
 
@@ -249,8 +249,8 @@ Partial Public NotInheritable Class MainForm
         Try
 
 
-            SettingsStore.bc.listrad = ComboBoxEx3.SelectedIndex
-            SettingsStore.bc.Save()
+            SettingsStore.Default.listrad = ComboBoxEx3.SelectedIndex
+            SettingsStore.Default.Save()
         Catch ex As Exception
 
 
@@ -260,7 +260,7 @@ Partial Public NotInheritable Class MainForm
     Private Sub PlaySelectedRadio(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
-            PlaybackHelper.jf()
+            PlaybackHelper.StopMelody()
             Dim ia As ListViewItem = CType(_radioItems.Item(ComboBoxEx3.SelectedIndex), ListViewItem)
             _currentRadioUrl = ia.SubItems(1).Text
             Player.URL = _currentRadioUrl
@@ -281,8 +281,8 @@ Partial Public NotInheritable Class MainForm
             TextBoxX2.Text -= 5
         End If
         Player.settings.volume = TextBoxX2.Text
-        SettingsStore.bc.valumradio = TextBoxX2.Text
-        SettingsStore.bc.Save()
+        SettingsStore.Default.valumradio = TextBoxX2.Text
+        SettingsStore.Default.Save()
     End Sub
 
     Private Sub IncreaseRadioVolume(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -290,8 +290,8 @@ Partial Public NotInheritable Class MainForm
             TextBoxX2.Text += 5
         End If
         Player.settings.volume = TextBoxX2.Text
-        SettingsStore.bc.valumradio = TextBoxX2.Text
-        SettingsStore.bc.Save()
+        SettingsStore.Default.valumradio = TextBoxX2.Text
+        SettingsStore.Default.Save()
 
     End Sub
 
@@ -315,7 +315,7 @@ Partial Public NotInheritable Class MainForm
             _radioItems.Remove(lv)
 
             ComboBoxEx3.Items.RemoveAt(ComboBoxEx3.SelectedIndex)
-            fr()
+            SaveStations()
             ComboBoxEx3.SelectedIndex = 0
         Catch ex As Exception
 
@@ -325,16 +325,16 @@ Partial Public NotInheritable Class MainForm
 #End Region
 
     Private Sub SaveMelodyChoice(ByVal sender As Object, ByVal e As System.EventArgs)
-        SettingsStore.bc.rad_melod = SwitchButton1.Value
-        SettingsStore.bc.Save()
+        SettingsStore.Default.rad_melod = SwitchButton1.Value
+        SettingsStore.Default.Save()
     End Sub
 
     Private Sub TickSnoozeCountdown(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            If SettingsStore.bc.minsound > 0 Then
+            If SettingsStore.Default.minsound > 0 Then
                 If _elapsedSeconds = 0 Then
-                    _elapsedSeconds = SettingsStore.bc.minsound - 1
-                    PlaybackHelper.jf()
+                    _elapsedSeconds = SettingsStore.Default.minsound - 1
+                    PlaybackHelper.StopMelody()
                     Player.controls.stop()
                     Timer3.Enabled = False
                     If SwitchButton2.Value = True Then
@@ -353,8 +353,8 @@ Partial Public NotInheritable Class MainForm
             TextBoxX3.Text -= 1
         End If
 
-        SettingsStore.bc.minsound = TextBoxX3.Text
-        SettingsStore.bc.Save()
+        SettingsStore.Default.minsound = TextBoxX3.Text
+        SettingsStore.Default.Save()
     End Sub
 
     Private Sub IncreaseMinuteSound(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -362,8 +362,8 @@ Partial Public NotInheritable Class MainForm
             TextBoxX3.Text += 1
         End If
 
-        SettingsStore.bc.minsound = TextBoxX3.Text
-        SettingsStore.bc.Save()
+        SettingsStore.Default.minsound = TextBoxX3.Text
+        SettingsStore.Default.Save()
     End Sub
 
     Private Sub ImportSoundFile(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -405,7 +405,7 @@ Partial Public NotInheritable Class MainForm
                 Exit Sub
             End If
 
-            PlaybackHelper.jf()
+            PlaybackHelper.StopMelody()
             IO.File.Delete(Application.StartupPath + jk("cLPJQ[c") & ComboBoxEx2.Text)
 
             ComboBoxEx2.Items.Clear()
@@ -494,19 +494,19 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     Private Sub SaveHourFormatChoice(ByVal sender As Object, ByVal e As System.EventArgs)
-        SettingsStore.bc.hortemno = CheckBoxX13.Checked
-        SettingsStore.bc.Save()
+        SettingsStore.Default.hortemno = CheckBoxX13.Checked
+        SettingsStore.Default.Save()
     End Sub
 
     Private Sub SaveAlarmTime(ByVal sender As Object, ByVal e As System.EventArgs)
-        SettingsStore.bc.budite2 = TimeSelector2.SelectedTime
-        SettingsStore.bc.Save()
+        SettingsStore.Default.budite2 = TimeSelector2.SelectedTime
+        SettingsStore.Default.Save()
 
     End Sub
 
     Private Sub SaveAutoStopSetting(ByVal sender As Object, ByVal e As System.EventArgs)
-        SettingsStore.bc.pjtmin = CheckBoxX11.Checked
-        SettingsStore.bc.Save()
+        SettingsStore.Default.pjtmin = CheckBoxX11.Checked
+        SettingsStore.Default.Save()
 
     End Sub
 
@@ -577,7 +577,7 @@ Partial Public NotInheritable Class MainForm
 
                 If _alarmMuted = False Then
 
-                    PlaybackHelper.je(_mediaFiles(ComboBoxEx2.SelectedIndex), ComboBoxEx2.SelectedIndex, 2)
+                    PlaybackHelper.PlayMelody(_mediaFiles(ComboBoxEx2.SelectedIndex), ComboBoxEx2.SelectedIndex, 2)
                 End If
                 LabelX15.BackColor = Color.Black
                 LabelX16.BackColor = Color.Black

@@ -4,11 +4,11 @@
 Friend NotInheritable Class SettingsStore
     Inherits Configuration.ApplicationSettingsBase
 
-    Private Shared ReadOnly _bc As SettingsStore = CType(Synchronized(New SettingsStore()), SettingsStore)
+    Private Shared ReadOnly _default As SettingsStore = CType(Synchronized(New SettingsStore()), SettingsStore)
 
-    Public Shared ReadOnly Property bc As SettingsStore
+    Public Shared ReadOnly Property [Default] As SettingsStore
         Get
-            Return _bc
+            Return _default
         End Get
     End Property
 

@@ -28,8 +28,8 @@ Public Class AlarmTests
                      Assert.Equal("06:30:00", form.expandablePanel2.TitleText)
                      Assert.Equal("06:30:00", form.LabelX14.Text)
                      Assert.False(form.expandablePanel2.Expanded)
-                     SettingsStore.bc.Reload()
-                     Assert.Equal(New TimeSpan(6, 30, 0), SettingsStore.bc.budite)
+                     SettingsStore.Default.Reload()
+                     Assert.Equal(New TimeSpan(6, 30, 0), SettingsStore.Default.budite)
                  End Sub)
     End Sub
 
@@ -44,8 +44,8 @@ Public Class AlarmTests
                      form.TimeSelector2.SelectedTime = New TimeSpan(8, 15, 0)
                      Raise(form.Timer1, "OnTick")
                      Assert.Equal("08:15:00", form.LabelX13.Text)
-                     SettingsStore.bc.Reload()
-                     Assert.Equal(New TimeSpan(8, 15, 0), SettingsStore.bc.budite2)
+                     SettingsStore.Default.Reload()
+                     Assert.Equal(New TimeSpan(8, 15, 0), SettingsStore.Default.budite2)
                  End Sub)
     End Sub
 

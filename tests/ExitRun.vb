@@ -8,10 +8,10 @@ Imports System.Threading
 Module ExitRun
 
     Sub Main()
-        SettingsStore.bc.Reset()
+        SettingsStore.Default.Reset()
         Dim form As MainForm = ShowForm()
         form.ButtonX6.PerformClick()
-        PlaybackHelper.je(MainForm.StationsFile, 0, 0)
+        PlaybackHelper.PlayMelody(MainForm.StationsFile, 0, 0)
         IO.File.Delete(MainForm.StationsFile)
         AddHandler AppDomain.CurrentDomain.ProcessExit,
             Sub()
@@ -19,7 +19,7 @@ Module ExitRun
                 Dim other As New Thread(Sub() free = New Mutex(False, "___zalroto").WaitOne(0))
                 other.Start()
                 other.Join()
-                Console.Write(String.Join(",", form.Player.status, PlaybackHelper.g, free))
+                Console.Write(String.Join(",", form.Player.status, PlaybackHelper.Status, free))
             End Sub
         form.ButtonX17.PerformClick()
     End Sub

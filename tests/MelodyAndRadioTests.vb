@@ -22,11 +22,11 @@ Public Class MelodyAndRadioTests
                      Assert.True(form.Timer3.Enabled)
                      form.ButtonX5.PerformClick()
                      Assert.False(form.Timer3.Enabled)
-                     Assert.NotEqual("Playing", PlaybackHelper.g)
+                     Assert.NotEqual("Playing", PlaybackHelper.Status)
                      RingNow(form)
                      form.ButtonX13.PerformClick()
                      Assert.False(form.Timer3.Enabled)
-                     Assert.Equal("Stopped", PlaybackHelper.g)
+                     Assert.Equal("Stopped", PlaybackHelper.Status)
                  End Sub)
     End Sub
 
@@ -46,8 +46,8 @@ Public Class MelodyAndRadioTests
                      form.TextBoxX3.Text = "120"
                      form.ButtonX12.PerformClick()
                      Assert.Equal("120", form.TextBoxX3.Text)
-                     SettingsStore.bc.Reload()
-                     Assert.Equal({100, 0, 120}, {SettingsStore.bc.valumsound, SettingsStore.bc.valumradio, SettingsStore.bc.minsound})
+                     SettingsStore.Default.Reload()
+                     Assert.Equal({100, 0, 120}, {SettingsStore.Default.valumsound, SettingsStore.Default.valumradio, SettingsStore.Default.minsound})
                  End Sub)
     End Sub
 
@@ -101,8 +101,8 @@ Public Class MelodyAndRadioTests
                      Assert.True(form.Timer4.Enabled)
                      form.ButtonX7.PerformClick()
                      Assert.Equal("Stopped", form.Player.status)
-                     SettingsStore.bc.Reload()
-                     Assert.Equal(1, SettingsStore.bc.listrad)
+                     SettingsStore.Default.Reload()
+                     Assert.Equal(1, SettingsStore.Default.listrad)
                  End Sub)
     End Sub
 

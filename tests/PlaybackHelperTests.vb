@@ -6,16 +6,16 @@ Imports System.Reflection
 Public Class PlaybackHelperTests
 
     <Fact>
-    Public Sub JePlaysTheFileAtTheSavedMelodyVolumeAndJfStopsIt()
+    Public Sub PlayMelodyPlaysTheFileAtTheSavedMelodyVolumeAndStopMelodyStopsIt()
         OnUiThread(Sub()
-                       SettingsStore.bc.Reset()
-                       SettingsStore.bc.valumsound = 35
-                       PlaybackHelper.je("/music/morning.mp3", 0, 0)
+                       SettingsStore.Default.Reset()
+                       SettingsStore.Default.valumsound = 35
+                       PlaybackHelper.PlayMelody("/music/morning.mp3", 0, 0)
                        Assert.Equal("/music/morning.mp3", PlaybackHelper._player.URL)
                        Assert.Equal(35, PlaybackHelper._player.settings.volume)
-                       Assert.Equal("Playing", PlaybackHelper.g)
-                       PlaybackHelper.jf()
-                       Assert.Equal("Stopped", PlaybackHelper.g)
+                       Assert.Equal("Playing", PlaybackHelper.Status)
+                       PlaybackHelper.StopMelody()
+                       Assert.Equal("Stopped", PlaybackHelper.Status)
                    End Sub)
     End Sub
 
@@ -28,22 +28,22 @@ Public Class PlaybackHelperTests
                            IO.File.WriteAllText(file, "")
                        Next
                        Dim ended As Action = Sub() GetType(PlaybackHelper).GetMethod("OnPlayStateChange", BindingFlags.Static Or BindingFlags.NonPublic).Invoke(Nothing, {8})
-                       PlaybackHelper.cr = 1
-                       PlaybackHelper.je(files(1), 1, 2)
-                       PlaybackHelper.jf()
+                       PlaybackHelper.KeepPlaying = 1
+                       PlaybackHelper.PlayMelody(files(1), 1, 2)
+                       PlaybackHelper.StopMelody()
                        ended()
                        Assert.Equal(files(1), PlaybackHelper._player.URL)
-                       Assert.Equal("Playing", PlaybackHelper.g)
-                       PlaybackHelper.je(files(1), 1, 1)
+                       Assert.Equal("Playing", PlaybackHelper.Status)
+                       PlaybackHelper.PlayMelody(files(1), 1, 1)
                        ended()
                        Assert.Equal(files(2), PlaybackHelper._player.URL)
                        ended()
                        Assert.Equal(files(0), PlaybackHelper._player.URL)
-                       PlaybackHelper.je(files(1), 1, 0)
+                       PlaybackHelper.PlayMelody(files(1), 1, 0)
                        ended()
-                       Assert.Equal("Stopped", PlaybackHelper.g)
-                       PlaybackHelper.cr = 0
-                       PlaybackHelper.je(files(1), 1, 1)
+                       Assert.Equal("Stopped", PlaybackHelper.Status)
+                       PlaybackHelper.KeepPlaying = 0
+                       PlaybackHelper.PlayMelody(files(1), 1, 1)
                        ended()
                        Assert.Equal(files(1), PlaybackHelper._player.URL)
                    End Sub)

@@ -42,7 +42,7 @@ Friend Module Ui
     ''' </summary>
     Friend Sub WithForm(ByVal body As Action(Of MainForm))
         OnUiThread(Sub()
-                       SettingsStore.bc.Reset()
+                       SettingsStore.Default.Reset()
                        IO.File.Delete(MainForm.StationsFile)
                        Dim form As MainForm = ShowForm()
                        Try
@@ -67,7 +67,7 @@ Friend Module Ui
     ''' </summary>
     Friend Function Restart(ByVal form As MainForm) As MainForm
         form.Dispose()
-        SettingsStore.bc.Reload()
+        SettingsStore.Default.Reload()
         Return ShowForm()
     End Function
 

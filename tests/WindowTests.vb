@@ -8,8 +8,8 @@ Public Class WindowTests
         WithForm(Sub(form)
                      form.ColorPalettePicker1.SelectedColor = Color.Red
                      Assert.All({form.LabelX3, form.LabelX7, form.LabelX9, form.LabelX11}, Sub(label) Assert.Equal(Color.Red, label.ForeColor))
-                     SettingsStore.bc.Reload()
-                     Assert.Equal(Color.Red, SettingsStore.bc.colors)
+                     SettingsStore.Default.Reload()
+                     Assert.Equal(Color.Red, SettingsStore.Default.colors)
                  End Sub)
     End Sub
 
