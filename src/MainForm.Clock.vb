@@ -3,38 +3,38 @@ Partial Public NotInheritable Class MainForm
 
     Friend WithEvents _mediaPlayer As WMPLib.WindowsMediaPlayer
 
-    Private Sub UpdateClock(ByVal g As System.Object, ByVal h As System.EventArgs)
-        Dim m As Integer
-        Dim n, o, r, s, t As String
-        Dim v As Integer = DateAndTime.Now.Month
-        Dim q As New DateTime(1, v, 1)
-        o = StringLookup.jk("")
-        m = Weekday(Date.Now.Date, FirstDayOfWeek.Sunday)
-        If m = 1 Then
-            o = StringLookup.jk("")
+    Private Sub UpdateClock(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim dayOfWeek As Integer
+        Dim dayMonth, dayName, firstAlarm, secondAlarm As String
+        Dim month As Integer = DateAndTime.Now.Month
+        Dim firstOfMonth As New DateTime(1, month, 1)
+        dayName = StringLookup.jk("")
+        dayOfWeek = Weekday(Date.Now.Date, FirstDayOfWeek.Sunday)
+        If dayOfWeek = 1 Then
+            dayName = StringLookup.jk("")
         End If
-        If m = 2 Then
-            o = StringLookup.jk("")
+        If dayOfWeek = 2 Then
+            dayName = StringLookup.jk("")
         End If
-        If m = 3 Then
-            o = StringLookup.jk("")
+        If dayOfWeek = 3 Then
+            dayName = StringLookup.jk("")
         End If
-        If m = 4 Then
-            o = StringLookup.jk("")
+        If dayOfWeek = 4 Then
+            dayName = StringLookup.jk("")
         End If
-        If m = 5 Then
-            o = StringLookup.jk("")
+        If dayOfWeek = 5 Then
+            dayName = StringLookup.jk("")
         End If
-        If m = 6 Then
-            o = StringLookup.jk("")
+        If dayOfWeek = 6 Then
+            dayName = StringLookup.jk("")
         End If
-        If m = 7 Then
-            o = StringLookup.jk("")
+        If dayOfWeek = 7 Then
+            dayName = StringLookup.jk("")
         End If
         Try
-            n = DateTime.Now.Day & DateTime.Now.Month
+            dayMonth = DateTime.Now.Day & DateTime.Now.Month
             If CheckBoxX12.Checked = False Then _alertPending = False
-            Select Case n
+            Select Case dayMonth
                 Case StringLookup.jk(ChrW(14) & ChrW(14))
                     LabelX1.Text = UCase(StringLookup.jk(""))
                     LabelX1.BackColor = Color.Red
@@ -97,26 +97,26 @@ Partial Public NotInheritable Class MainForm
             End Select
 
             If SwitchButton2.Value = True Then
-                r = TimeSelector1.SelectedTime.ToString
-                s = TimeSelector2.SelectedTime.ToString
-                LabelX14.Text = r
+                firstAlarm = TimeSelector1.SelectedTime.ToString
+                secondAlarm = TimeSelector2.SelectedTime.ToString
+                LabelX14.Text = firstAlarm
                 If CheckBoxX10.Checked = True Then
-                    LabelX13.Text = s
+                    LabelX13.Text = secondAlarm
                 Else
                     LabelX13.Text = StringLookup.jk("")
                 End If
 
-                Select Case m
+                Select Case dayOfWeek
                     Case 1  'Sunday
                         If CheckBoxX8.Checked = True Then
                             If CheckBoxX10.Checked = True Then
-                                If TimeOfDay = CDate(r) Or TimeOfDay = CDate(s) Then
+                                If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
                                     End If
                                 End If
                             Else
-                                If TimeOfDay = CDate(r) Then
+                                If TimeOfDay = CDate(firstAlarm) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
                                     End If
@@ -126,13 +126,13 @@ Partial Public NotInheritable Class MainForm
                     Case 2  'Monday
                         If CheckBoxX2.Checked = True Then
                             If CheckBoxX10.Checked = True Then
-                                If TimeOfDay = CDate(r) Or TimeOfDay = CDate(s) Then
+                                If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
                                     End If
                                 End If
                             Else
-                                If TimeOfDay = CDate(r) Then
+                                If TimeOfDay = CDate(firstAlarm) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
                                     End If
@@ -142,13 +142,13 @@ Partial Public NotInheritable Class MainForm
                     Case 3  'Tueday
                         If CheckBoxX3.Checked = True Then
                             If CheckBoxX10.Checked = True Then
-                                If TimeOfDay = CDate(r) Or TimeOfDay = CDate(s) Then
+                                If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
                                     End If
                                 End If
                             Else
-                                If TimeOfDay = CDate(r) Then
+                                If TimeOfDay = CDate(firstAlarm) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
                                     End If
@@ -158,13 +158,13 @@ Partial Public NotInheritable Class MainForm
                     Case 4  'Wed
                         If CheckBoxX4.Checked = True Then
                             If CheckBoxX10.Checked = True Then
-                                If TimeOfDay = CDate(r) Or TimeOfDay = CDate(s) Then
+                                If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
                                     End If
                                 End If
                             Else
-                                If TimeOfDay = CDate(r) Then
+                                If TimeOfDay = CDate(firstAlarm) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
                                     End If
@@ -174,13 +174,13 @@ Partial Public NotInheritable Class MainForm
                     Case 5
                         If CheckBoxX5.Checked = True Then
                             If CheckBoxX10.Checked = True Then
-                                If TimeOfDay = CDate(r) Or TimeOfDay = CDate(s) Then
+                                If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
                                     End If
                                 End If
                             Else
-                                If TimeOfDay = CDate(r) Then
+                                If TimeOfDay = CDate(firstAlarm) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
                                     End If
@@ -190,13 +190,13 @@ Partial Public NotInheritable Class MainForm
                     Case 6
                         If CheckBoxX6.Checked = True Then
                             If CheckBoxX10.Checked = True Then
-                                If TimeOfDay = CDate(r) Or TimeOfDay = CDate(s) Then
+                                If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
                                     End If
                                 End If
                             Else
-                                If TimeOfDay = CDate(r) Then
+                                If TimeOfDay = CDate(firstAlarm) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
                                     End If
@@ -206,13 +206,13 @@ Partial Public NotInheritable Class MainForm
                     Case 7
                         If CheckBoxX7.Checked = True Then
                             If CheckBoxX10.Checked = True Then
-                                If TimeOfDay = CDate(r) Or TimeOfDay = CDate(s) Then
+                                If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
                                     End If
                                 End If
                             Else
-                                If TimeOfDay = CDate(r) Then
+                                If TimeOfDay = CDate(firstAlarm) Then
                                     If _alertPending <> True Then
                                         RestartCountdown()
                                     End If
@@ -222,7 +222,7 @@ Partial Public NotInheritable Class MainForm
                 End Select
             End If
 
-            LabelX7.Text = UCase(o & StringLookup.jk(ChrW(31)) & DateTime.Now.Day & StringLookup.jk(ChrW(31) & ChrW(31)) & q.ToString(StringLookup.jk("rrrr")) & StringLookup.jk(ChrW(31)) & DateAndTime.Now.Year)
+            LabelX7.Text = UCase(dayName & StringLookup.jk(ChrW(31)) & DateTime.Now.Day & StringLookup.jk(ChrW(31) & ChrW(31)) & firstOfMonth.ToString(StringLookup.jk("rrrr")) & StringLookup.jk(ChrW(31)) & DateAndTime.Now.Year)
             If CheckBoxX9.Checked = True Then
                 LabelX3.Text = DateAndTime.Now.ToLongTimeString
             End If
@@ -270,13 +270,13 @@ Partial Public NotInheritable Class MainForm
             InvokeWmiStatusMethod(_alarmState)
         End Try
     End Sub
-    Private Sub DoNothing(ByVal g As System.Object, ByVal h As System.EventArgs)
+    Private Sub DoNothing(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
     End Sub
-    Private Sub ApplyFontsForExpansion(ByVal g As System.Object, ByVal h As DevComponents.DotNetBar.ExpandedChangeEventArgs)
+    Private Sub ApplyFontsForExpansion(ByVal sender As System.Object, ByVal e As DevComponents.DotNetBar.ExpandedChangeEventArgs)
         ApplyFontsForExpansion(expandablePanel1.Expanded)
     End Sub
-    Private Sub OnPanelExpandedChanged(ByVal g As System.Object, ByVal h As DevComponents.DotNetBar.ExpandedChangeEventArgs)
+    Private Sub OnPanelExpandedChanged(ByVal sender As System.Object, ByVal e As DevComponents.DotNetBar.ExpandedChangeEventArgs)
         ApplyFontsForExpansion(expandablePanel4.Expanded)
     End Sub
     Private Sub ApplyFontsForExpansion(ByVal expanded As Boolean)
@@ -324,7 +324,7 @@ Partial Public NotInheritable Class MainForm
 
         End Try
     End Sub
-    Private Sub OnColorChanged(ByVal g As System.Object, ByVal h As System.EventArgs)
+    Private Sub OnColorChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         _displayColor = ColorPalettePicker1.SelectedColor
         LabelX3.ForeColor = _displayColor
         LabelX7.ForeColor = _displayColor
@@ -333,7 +333,7 @@ Partial Public NotInheritable Class MainForm
         SettingsStore.Default.colors = _displayColor
         SettingsStore.Default.Save()
     End Sub
-    Private Sub OnTimeChanged(ByVal g As System.Object, ByVal h As System.EventArgs)
+    Private Sub OnTimeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         expandablePanel2.TitleText = TimeSelector1.SelectedTime.ToString
         expandablePanel2.Expanded = False
         LabelX14.Text = TimeSelector1.SelectedTime.ToString
@@ -341,7 +341,7 @@ Partial Public NotInheritable Class MainForm
         SettingsStore.Default.budite = TimeSelector1.SelectedTime
         SettingsStore.Default.Save()
     End Sub
-    Private Sub RefreshLayout(ByVal g As System.Object, ByVal h As System.EventArgs)
+    Private Sub RefreshLayout(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If SwitchButton2.Value = False Then
             ExpandablePanel5.Enabled = False
             expandablePanel2.Enabled = False

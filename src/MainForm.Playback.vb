@@ -60,9 +60,9 @@ Partial Public NotInheritable Class MainForm
                 PictureBox1.Image = My.Resources.clock
                 ComboBoxEx2.Items.Clear()
                 _mediaFiles = FileIO.FileSystem.GetFiles(Application.StartupPath + jk("cLPJQ[c"), FileIO.SearchOption.SearchAllSubDirectories, jk(ChrW(21) & ChrW(17) & "RO" & ChrW(12)))
-                For Each c As String In _mediaFiles
+                For Each melody As String In _mediaFiles
 
-                    ComboBoxEx2.Items.Add(FileIO.FileSystem.GetName(c))
+                    ComboBoxEx2.Items.Add(FileIO.FileSystem.GetName(melody))
 
                 Next
                 ComboBoxEx2.SelectedIndex = SettingsStore.Default.sound
@@ -261,8 +261,8 @@ Partial Public NotInheritable Class MainForm
         Try
 
             PlaybackHelper.StopMelody()
-            Dim ia As ListViewItem = CType(_radioItems.Item(ComboBoxEx3.SelectedIndex), ListViewItem)
-            _currentRadioUrl = ia.SubItems(1).Text
+            Dim station As ListViewItem = CType(_radioItems.Item(ComboBoxEx3.SelectedIndex), ListViewItem)
+            _currentRadioUrl = station.SubItems(1).Text
             Player.URL = _currentRadioUrl
             Player.controls.play()
             Player.settings.volume = TextBoxX2.Text
@@ -310,9 +310,9 @@ Partial Public NotInheritable Class MainForm
             End If
             Player.controls.stop()
 
-            Dim lv As ListViewItem = CType(_radioItems.Item(ComboBoxEx3.SelectedIndex), ListViewItem)
+            Dim station As ListViewItem = CType(_radioItems.Item(ComboBoxEx3.SelectedIndex), ListViewItem)
 
-            _radioItems.Remove(lv)
+            _radioItems.Remove(station)
 
             ComboBoxEx3.Items.RemoveAt(ComboBoxEx3.SelectedIndex)
             SaveStations()
@@ -374,15 +374,15 @@ Partial Public NotInheritable Class MainForm
             OpenFileDialog1.FileName = jk("‘‰Ñ‰È ‰Ë‰ËÂ‰áÞ‰Ê‹Ê")
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
 
-            Dim wav As String = FileIO.FileSystem.GetName(OpenFileDialog1.FileName)
+            Dim fileName As String = FileIO.FileSystem.GetName(OpenFileDialog1.FileName)
 
-            System.IO.File.Copy(OpenFileDialog1.FileName, Application.StartupPath + jk("cLPJQ[c") & wav)
+            System.IO.File.Copy(OpenFileDialog1.FileName, Application.StartupPath + jk("cLPJQ[c") & fileName)
 
             ComboBoxEx2.Items.Clear()
             _mediaFiles = FileIO.FileSystem.GetFiles(Application.StartupPath + jk("cLPJQ[c"), FileIO.SearchOption.SearchAllSubDirectories, jk(ChrW(21) & ChrW(17) & "RO" & ChrW(12)))
-            For Each c As String In _mediaFiles
+            For Each melody As String In _mediaFiles
 
-                ComboBoxEx2.Items.Add(FileIO.FileSystem.GetName(c))
+                ComboBoxEx2.Items.Add(FileIO.FileSystem.GetName(melody))
             Next
         Catch ex As Exception
         End Try
@@ -410,9 +410,9 @@ Partial Public NotInheritable Class MainForm
 
             ComboBoxEx2.Items.Clear()
             _mediaFiles = FileIO.FileSystem.GetFiles(Application.StartupPath + jk("cLPJQ[c"), FileIO.SearchOption.SearchAllSubDirectories, jk(ChrW(21) & ChrW(17) & "RO" & ChrW(12)))
-            For Each c As String In _mediaFiles
+            For Each melody As String In _mediaFiles
 
-                ComboBoxEx2.Items.Add(FileIO.FileSystem.GetName(c))
+                ComboBoxEx2.Items.Add(FileIO.FileSystem.GetName(melody))
 
             Next
 
@@ -564,15 +564,15 @@ Partial Public NotInheritable Class MainForm
 
             Dim st As TimeSpan = TimeSpan.Parse(jk("ÆÆ‰ÆÆÞ‰ÆÆÞۉÆÆ"))
 
-            Dim st2 As TimeSpan = TimeSpan.Parse(_fileName)
+            Dim slotTime As TimeSpan = TimeSpan.Parse(_fileName)
 
-            Dim st3 As TimeSpan = st2 - st
+            Dim timeLeft As TimeSpan = slotTime - st
 
-            _fileName = st3.ToString()
+            _fileName = timeLeft.ToString()
             LabelX19.Text = _fileName
 
             Dim st4 As TimeSpan = TimeSpan.Parse(jk("ÆÆ‰ÆÆ‰ÆÆ"))
-            If st4 = st3 Then
+            If st4 = timeLeft Then
 
 
                 If _alarmMuted = False Then
