@@ -33,64 +33,64 @@ Partial Public NotInheritable Class MainForm
         End If
         Try
             dayMonth = DateTime.Now.Day & DateTime.Now.Month
-            If CheckBoxX12.Checked = False Then _alertPending = False
+            If CheckBoxX12.Checked = False Then _skipToday = False
             Select Case dayMonth
                 Case StringLookup.jk(ChrW(14) & ChrW(14))
                     LabelX1.Text = UCase(StringLookup.jk(""))
                     LabelX1.BackColor = Color.Red
-                    If CheckBoxX12.Checked = True Then _alertPending = True
+                    If CheckBoxX12.Checked = True Then _skipToday = True
                 Case StringLookup.jk(ChrW(13) & ChrW(14))
                     LabelX1.Text = UCase(StringLookup.jk(""))
                     LabelX1.BackColor = Color.Red
-                    If CheckBoxX12.Checked = True Then _alertPending = True
+                    If CheckBoxX12.Checked = True Then _skipToday = True
                 Case StringLookup.jk(ChrW(12) & ChrW(14))
                     LabelX1.Text = UCase(StringLookup.jk(""))
                     LabelX1.BackColor = Color.Red
-                    If CheckBoxX12.Checked = True Then _alertPending = True
+                    If CheckBoxX12.Checked = True Then _skipToday = True
                 Case StringLookup.jk(ChrW(11) & ChrW(14))
                     LabelX1.Text = UCase(StringLookup.jk(""))
                     LabelX1.BackColor = Color.Red
-                    If CheckBoxX12.Checked = True Then _alertPending = True
+                    If CheckBoxX12.Checked = True Then _skipToday = True
                 Case StringLookup.jk(ChrW(10) & ChrW(14))
                     LabelX1.Text = UCase(StringLookup.jk(""))
                     LabelX1.BackColor = Color.Red
-                    If CheckBoxX12.Checked = True Then _alertPending = True
+                    If CheckBoxX12.Checked = True Then _skipToday = True
                 Case StringLookup.jk(ChrW(9) & ChrW(14))
                     LabelX1.Text = UCase(StringLookup.jk(""))
                     LabelX1.BackColor = Color.Red
-                    If CheckBoxX12.Checked = True Then _alertPending = True
+                    If CheckBoxX12.Checked = True Then _skipToday = True
                 Case StringLookup.jk(ChrW(8) & ChrW(14))
                     LabelX1.Text = UCase(StringLookup.jk(""))
                     LabelX1.BackColor = Color.Red
-                    If CheckBoxX12.Checked = True Then _alertPending = True
+                    If CheckBoxX12.Checked = True Then _skipToday = True
                 Case StringLookup.jk(ChrW(7) & ChrW(14))
                     LabelX1.Text = UCase(StringLookup.jk(""))
                     LabelX1.BackColor = Color.Red
-                    If CheckBoxX12.Checked = True Then _alertPending = True
+                    If CheckBoxX12.Checked = True Then _skipToday = True
                 Case StringLookup.jk(ChrW(13) & ChrW(12) & ChrW(13))
                     LabelX1.Text = UCase(StringLookup.jk(""))
                     LabelX1.BackColor = Color.Red
-                    If CheckBoxX12.Checked = True Then _alertPending = True
+                    If CheckBoxX12.Checked = True Then _skipToday = True
                 Case StringLookup.jk(ChrW(7) & ChrW(12))
                     LabelX1.Text = UCase(StringLookup.jk(""))
                     LabelX1.BackColor = Color.Red
-                    If CheckBoxX12.Checked = True Then _alertPending = True
+                    If CheckBoxX12.Checked = True Then _skipToday = True
                 Case StringLookup.jk(ChrW(14) & ChrW(10))
                     LabelX1.Text = UCase(StringLookup.jk(""))
                     LabelX1.BackColor = Color.Red
-                    If CheckBoxX12.Checked = True Then _alertPending = True
+                    If CheckBoxX12.Checked = True Then _skipToday = True
                 Case StringLookup.jk(ChrW(6) & ChrW(10))
                     LabelX1.Text = UCase(StringLookup.jk(""))
                     LabelX1.BackColor = Color.Red
-                    If CheckBoxX12.Checked = True Then _alertPending = True
+                    If CheckBoxX12.Checked = True Then _skipToday = True
                 Case StringLookup.jk(ChrW(14) & ChrW(13) & ChrW(9))
                     LabelX1.Text = UCase(StringLookup.jk(""))
                     LabelX1.BackColor = Color.Red
-                    If CheckBoxX12.Checked = True Then _alertPending = True
+                    If CheckBoxX12.Checked = True Then _skipToday = True
                 Case StringLookup.jk(ChrW(11) & ChrW(14) & ChrW(14))
                     LabelX1.Text = UCase(StringLookup.jk(""))
                     LabelX1.BackColor = Color.Red
-                    If CheckBoxX12.Checked = True Then _alertPending = True
+                    If CheckBoxX12.Checked = True Then _skipToday = True
                 Case Else
                     LabelX1.Text = StringLookup.jk("")
                     LabelX1.BackColor = Color.Black
@@ -111,14 +111,14 @@ Partial Public NotInheritable Class MainForm
                         If CheckBoxX8.Checked = True Then
                             If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
-                                    If _alertPending <> True Then
-                                        RestartCountdown()
+                                    If _skipToday <> True Then
+                                        RingAlarm()
                                     End If
                                 End If
                             Else
                                 If TimeOfDay = CDate(firstAlarm) Then
-                                    If _alertPending <> True Then
-                                        RestartCountdown()
+                                    If _skipToday <> True Then
+                                        RingAlarm()
                                     End If
                                 End If
                             End If
@@ -127,14 +127,14 @@ Partial Public NotInheritable Class MainForm
                         If CheckBoxX2.Checked = True Then
                             If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
-                                    If _alertPending <> True Then
-                                        RestartCountdown()
+                                    If _skipToday <> True Then
+                                        RingAlarm()
                                     End If
                                 End If
                             Else
                                 If TimeOfDay = CDate(firstAlarm) Then
-                                    If _alertPending <> True Then
-                                        RestartCountdown()
+                                    If _skipToday <> True Then
+                                        RingAlarm()
                                     End If
                                 End If
                             End If
@@ -143,14 +143,14 @@ Partial Public NotInheritable Class MainForm
                         If CheckBoxX3.Checked = True Then
                             If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
-                                    If _alertPending <> True Then
-                                        RestartCountdown()
+                                    If _skipToday <> True Then
+                                        RingAlarm()
                                     End If
                                 End If
                             Else
                                 If TimeOfDay = CDate(firstAlarm) Then
-                                    If _alertPending <> True Then
-                                        RestartCountdown()
+                                    If _skipToday <> True Then
+                                        RingAlarm()
                                     End If
                                 End If
                             End If
@@ -159,14 +159,14 @@ Partial Public NotInheritable Class MainForm
                         If CheckBoxX4.Checked = True Then
                             If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
-                                    If _alertPending <> True Then
-                                        RestartCountdown()
+                                    If _skipToday <> True Then
+                                        RingAlarm()
                                     End If
                                 End If
                             Else
                                 If TimeOfDay = CDate(firstAlarm) Then
-                                    If _alertPending <> True Then
-                                        RestartCountdown()
+                                    If _skipToday <> True Then
+                                        RingAlarm()
                                     End If
                                 End If
                             End If
@@ -175,14 +175,14 @@ Partial Public NotInheritable Class MainForm
                         If CheckBoxX5.Checked = True Then
                             If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
-                                    If _alertPending <> True Then
-                                        RestartCountdown()
+                                    If _skipToday <> True Then
+                                        RingAlarm()
                                     End If
                                 End If
                             Else
                                 If TimeOfDay = CDate(firstAlarm) Then
-                                    If _alertPending <> True Then
-                                        RestartCountdown()
+                                    If _skipToday <> True Then
+                                        RingAlarm()
                                     End If
                                 End If
                             End If
@@ -191,14 +191,14 @@ Partial Public NotInheritable Class MainForm
                         If CheckBoxX6.Checked = True Then
                             If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
-                                    If _alertPending <> True Then
-                                        RestartCountdown()
+                                    If _skipToday <> True Then
+                                        RingAlarm()
                                     End If
                                 End If
                             Else
                                 If TimeOfDay = CDate(firstAlarm) Then
-                                    If _alertPending <> True Then
-                                        RestartCountdown()
+                                    If _skipToday <> True Then
+                                        RingAlarm()
                                     End If
                                 End If
                             End If
@@ -207,14 +207,14 @@ Partial Public NotInheritable Class MainForm
                         If CheckBoxX7.Checked = True Then
                             If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
-                                    If _alertPending <> True Then
-                                        RestartCountdown()
+                                    If _skipToday <> True Then
+                                        RingAlarm()
                                     End If
                                 End If
                             Else
                                 If TimeOfDay = CDate(firstAlarm) Then
-                                    If _alertPending <> True Then
-                                        RestartCountdown()
+                                    If _skipToday <> True Then
+                                        RingAlarm()
                                     End If
                                 End If
                             End If
@@ -236,10 +236,10 @@ Partial Public NotInheritable Class MainForm
 
         End Try
     End Sub
-    Public Sub ReloadDisplay()
+    Public Sub PlayRadio()
         PlaySelectedRadio(Nothing, Nothing)
     End Sub
-    Private Sub RestartCountdown()
+    Private Sub RingAlarm()
         Try
             PlaybackHelper.StopMelody()
             Player.controls.stop()
@@ -254,20 +254,20 @@ Partial Public NotInheritable Class MainForm
                 End If
             End If
             Timer3.Enabled = True
-            _elapsedSeconds = CType(TextBoxX3.Text, Integer) - 1
+            _alarmMinutesLeft = CType(TextBoxX3.Text, Integer) - 1
             Timer5.Dispose()
             Timer5.Interval = 60000
             Timer5.Enabled = True
-            _cycleIndex = 1
-            If _alarmState = 1 Then
-                _alarmState = 70
-                InvokeWmiStatusMethod(_alarmState)
+            _mayRepeat = 1
+            If _brightness = 1 Then
+                _brightness = 70
+                SetScreenBrightness(_brightness)
             End If
             Timer8.Enabled = True
 
         Catch ex As Exception
-            _alarmState = 70
-            InvokeWmiStatusMethod(_alarmState)
+            _brightness = 70
+            SetScreenBrightness(_brightness)
         End Try
     End Sub
     Private Sub DoNothing(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -356,8 +356,8 @@ Partial Public NotInheritable Class MainForm
         If SettingsStore.Default.hortemno = True Then
             If DateTime.Now.ToLongTimeString = StringLookup.jk("") Or DateTime.Now.ToLongTimeString = StringLookup.jk("") Or DateTime.Now.ToLongTimeString = StringLookup.jk("") Then
                 If WindowState.ToString = StringLookup.jk("r^GVRVEZ[") Or WindowState.ToString = StringLookup.jk("qPMR^S") Then
-                    _alarmState = 1
-                    InvokeWmiStatusMethod(_alarmState)
+                    _brightness = 1
+                    SetScreenBrightness(_brightness)
                 End If
             End If
 

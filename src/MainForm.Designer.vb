@@ -10,8 +10,8 @@ Partial Public NotInheritable Class MainForm
         Me.Timer2 = NewTimer(1000, True, AddressOf RefreshLayout)
         Me.Timer3 = NewTimer(500, False, AddressOf ToggleClockIcon)
         Me.Timer4 = NewTimer(500, False, AddressOf ToggleRadioIcon)
-        Me.Timer5 = NewTimer(60000, False, AddressOf TickSnoozeCountdown)
-        Me.Timer6 = NewTimer(60000, False, AddressOf TickAutoStopCountdown)
+        Me.Timer5 = NewTimer(60000, False, AddressOf TickAlarmLengthCountdown)
+        Me.Timer6 = NewTimer(60000, False, AddressOf TickRepeatCountdown)
         Me.Timer7 = NewTimer(1000, False, AddressOf CheckAlarmElapsed)
         Me.Timer8 = NewTimer(10000, False, AddressOf OnStepTimerTick)
         Me.Timer9 = NewTimer(10000, True, AddressOf OnCycleTick)
@@ -196,10 +196,10 @@ Partial Public NotInheritable Class MainForm
         AddHandler Me.ButtonX13.Click, AddressOf OnStopPlaybackClick
         AddHandler Me.ButtonX6.Click, AddressOf ResumePlaybackAndPlay
         AddHandler Me.ButtonX7.Click, AddressOf StopRadio
-        AddHandler Me.ButtonX10.Click, AddressOf ShowSettingsForm
+        AddHandler Me.ButtonX10.Click, AddressOf ShowAddStationForm
         AddHandler Me.ButtonX14.Click, AddressOf RemoveSelectedRadio
-        AddHandler Me.ButtonX15.Click, AddressOf OnResetClick
-        AddHandler Me.ButtonX16.Click, AddressOf ToggleAlarmEnabled
+        AddHandler Me.ButtonX15.Click, AddressOf StopAlarm
+        AddHandler Me.ButtonX16.Click, AddressOf ToggleBrightness
         AddHandler Me.ButtonX17.Click, AddressOf CleanupAndExit
         AddHandler Me.SwitchButton2.ValueChanged, AddressOf LoadSoundFiles
         AddHandler Me.SwitchButton1.ValueChanged, AddressOf SaveMelodyChoice
@@ -208,8 +208,8 @@ Partial Public NotInheritable Class MainForm
         AddHandler Me.expandablePanel1.ExpandedChanged, AddressOf ApplyFontsForExpansion
         AddHandler Me.expandablePanel4.ExpandedChanged, AddressOf OnPanelExpandedChanged
         AddHandler Me.CheckBoxX9.CheckedChanged, AddressOf UpdateClockLabel
-        AddHandler Me.CheckBoxX11.CheckedChanged, AddressOf SaveAutoStopSetting
-        AddHandler Me.CheckBoxX13.CheckedChanged, AddressOf SaveHourFormatChoice
+        AddHandler Me.CheckBoxX11.CheckedChanged, AddressOf SaveRepeatSetting
+        AddHandler Me.CheckBoxX13.CheckedChanged, AddressOf SaveNightDimmingChoice
         AddHandler Me.RadioButton1.CheckedChanged, AddressOf OnRadioAChecked
         AddHandler Me.RadioButton2.CheckedChanged, AddressOf OnRadioBChecked
         AddHandler Me.RadioButton3.CheckedChanged, AddressOf OnRadioCChecked

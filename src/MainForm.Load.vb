@@ -95,21 +95,21 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     Private Sub OnStepTimerTick(sender As Object, e As EventArgs)
-        Static _pendingChanges As Integer = 1
-        If _pendingChanges = 4 Then
-            _pendingChanges = 0
+        Static _page As Integer = 1
+        If _page = 4 Then
+            _page = 0
         End If
-        _pendingChanges += 1
-        RefreshDisplay(_pendingChanges)
+        _page += 1
+        RefreshDisplay(_page)
     End Sub
 
     Private Sub OnCountdownTick(sender As Object, e As EventArgs)
         Try
-            If _countdown2 = 0 Then
-                _countdown2 = 60
+            If _refreshCountdown = 0 Then
+                _refreshCountdown = 60
                 RefreshDisplay(1)
             End If
-            _countdown2 -= 1
+            _refreshCountdown -= 1
         Catch ex As Exception
         End Try
     End Sub
@@ -120,14 +120,14 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     Private Sub OnCycleTick(sender As Object, e As EventArgs)
-        Static _cycleIndex2 As Integer = 1
+        Static _page As Integer = 1
         Try
-            If _cycleIndex2 < 4 Then
-                _cycleIndex2 = _cycleIndex2 + 1
+            If _page < 4 Then
+                _page = _page + 1
             Else
-                _cycleIndex2 = 1
+                _page = 1
             End If
-            RefreshDisplay(_cycleIndex2)
+            RefreshDisplay(_page)
         Catch ex As Exception
         End Try
     End Sub

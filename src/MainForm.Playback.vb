@@ -98,7 +98,7 @@ Partial Public NotInheritable Class MainForm
         SettingsStore.Default.Save()
     End Sub
 
-    Private Sub OnResetClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub StopAlarm(ByVal sender As Object, ByVal e As System.EventArgs)
 
 
         PlaybackHelper.StopMelody()
@@ -114,7 +114,7 @@ Partial Public NotInheritable Class MainForm
         PictureBox2.Image = My.Resources.radio_2_gray
         NotifyIcon1.Icon = My.Resources.candy_clock
         If CheckBoxX11.Checked = True Then
-            If _cycleIndex = 1 Then
+            If _mayRepeat = 1 Then
 
                 Timer6.Enabled = True
             End If
@@ -194,10 +194,10 @@ Partial Public NotInheritable Class MainForm
 
     Private Sub OnMinimizeClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Me.WindowState = FormWindowState.Minimized
-        If _alarmState = 1 Then
-            _alarmState = 70
+        If _brightness = 1 Then
+            _brightness = 70
 
-            InvokeWmiStatusMethod(_alarmState)
+            SetScreenBrightness(_brightness)
         End If
     End Sub
     Private Sub CleanupAndExit(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -207,10 +207,10 @@ Partial Public NotInheritable Class MainForm
         SaveStations()
         StopPlayers()
 
-        If _alarmState = 1 Then
-            _alarmState = 70
+        If _brightness = 1 Then
+            _brightness = 70
 
-            InvokeWmiStatusMethod(_alarmState)
+            SetScreenBrightness(_brightness)
         End If
 
         ReleaseSingleInstance()
@@ -221,7 +221,7 @@ Partial Public NotInheritable Class MainForm
 
     End Sub
 
-    Private Sub ShowSettingsForm(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ShowAddStationForm(ByVal sender As Object, ByVal e As System.EventArgs)
         AddStationForm.Show()
     End Sub
 
@@ -329,11 +329,11 @@ Partial Public NotInheritable Class MainForm
         SettingsStore.Default.Save()
     End Sub
 
-    Private Sub TickSnoozeCountdown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TickAlarmLengthCountdown(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             If SettingsStore.Default.minsound > 0 Then
-                If _elapsedSeconds = 0 Then
-                    _elapsedSeconds = SettingsStore.Default.minsound - 1
+                If _alarmMinutesLeft = 0 Then
+                    _alarmMinutesLeft = SettingsStore.Default.minsound - 1
                     PlaybackHelper.StopMelody()
                     Player.controls.stop()
                     Timer3.Enabled = False
@@ -342,7 +342,7 @@ Partial Public NotInheritable Class MainForm
                     End If
                     Timer5.Enabled = False
                 End If
-                _elapsedSeconds -= 1
+                _alarmMinutesLeft -= 1
             End If
         Catch ex As Exception
         End Try
@@ -429,22 +429,22 @@ Partial Public NotInheritable Class MainForm
 #Region "  Status loop  "
 
     Private Sub ToggleRadioIcon(ByVal sender As Object, ByVal e As System.EventArgs)
-        Static _maxItems As Integer = 0
-        If _maxItems = 0 Then
+        Static _radioIconStep As Integer = 0
+        If _radioIconStep = 0 Then
 
             PictureBox2.Image = My.Resources.radio_2_gray
-            _maxItems = 1
+            _radioIconStep = 1
         Else
             PictureBox2.Image = Nothing
-            _maxItems = 0
+            _radioIconStep = 0
         End If
     End Sub
 
     Private Sub OnCloseClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        If _alarmState = 1 Then
-            _alarmState = 70
+        If _brightness = 1 Then
+            _brightness = 70
 
-            InvokeWmiStatusMethod(_alarmState)
+            SetScreenBrightness(_brightness)
         End If
         Me.Close()
     End Sub
@@ -458,7 +458,7 @@ Partial Public NotInheritable Class MainForm
         End If
     End Sub
 
-    Public Shared Sub InvokeWmiStatusMethod(ByVal level As Byte)
+    Public Shared Sub SetScreenBrightness(ByVal level As Byte)
         Dim scope As New ManagementScope(jk(""))
         Dim query As New SelectQuery(jk(""))
         Try
@@ -473,27 +473,27 @@ Partial Public NotInheritable Class MainForm
         End Try
     End Sub
 
-    Private Sub ToggleAlarmEnabled(ByVal sender As Object, ByVal e As System.EventArgs)
-        Static _alarmSwitchStep As Integer = 0
+    Private Sub ToggleBrightness(ByVal sender As Object, ByVal e As System.EventArgs)
+        Static _brightnessStep As Integer = 0
         Try
-            If _alarmSwitchStep = 0 Then
-                _alarmState = 1
-                InvokeWmiStatusMethod(_alarmState)
+            If _brightnessStep = 0 Then
+                _brightness = 1
+                SetScreenBrightness(_brightness)
             End If
-            If _alarmSwitchStep = 1 Then
-                _alarmState = 70
-                InvokeWmiStatusMethod(_alarmState)
+            If _brightnessStep = 1 Then
+                _brightness = 70
+                SetScreenBrightness(_brightness)
             End If
-            If _alarmSwitchStep = 0 Then
-                _alarmSwitchStep += 1
+            If _brightnessStep = 0 Then
+                _brightnessStep += 1
             Else
-                _alarmSwitchStep = 0
+                _brightnessStep = 0
             End If
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub SaveHourFormatChoice(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SaveNightDimmingChoice(ByVal sender As Object, ByVal e As System.EventArgs)
         SettingsStore.Default.hortemno = CheckBoxX13.Checked
         SettingsStore.Default.Save()
     End Sub
@@ -504,24 +504,24 @@ Partial Public NotInheritable Class MainForm
 
     End Sub
 
-    Private Sub SaveAutoStopSetting(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SaveRepeatSetting(ByVal sender As Object, ByVal e As System.EventArgs)
         SettingsStore.Default.pjtmin = CheckBoxX11.Checked
         SettingsStore.Default.Save()
 
     End Sub
 
-    Private Sub TickAutoStopCountdown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TickRepeatCountdown(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
-            If _autoStopCounter = 0 Then
+            If _repeatCountdown = 0 Then
 
-                _autoStopCounter = 4
-                RestartCountdown()
+                _repeatCountdown = 4
+                RingAlarm()
                 Timer6.Enabled = False
-                _cycleIndex = 0
+                _mayRepeat = 0
             End If
 
-            _autoStopCounter -= 1
+            _repeatCountdown -= 1
         Catch ex As Exception
         End Try
     End Sub
@@ -536,7 +536,7 @@ Partial Public NotInheritable Class MainForm
             LabelX18.BackColor = Color.Black
             Static _firstSlotStep As Integer
             If _firstSlotStep = 0 Then
-                _fileName = LabelX15.Text
+                _slotTimeLeft = LabelX15.Text
                 Timer7.Enabled = True
                 expandablePanel4.Expanded = False
                 expandablePanel1.Expanded = False
@@ -564,12 +564,12 @@ Partial Public NotInheritable Class MainForm
 
             Dim st As TimeSpan = TimeSpan.Parse(jk("ÆÆ‰ÆÆÞ‰ÆÆÞۉÆÆ"))
 
-            Dim slotTime As TimeSpan = TimeSpan.Parse(_fileName)
+            Dim slotTime As TimeSpan = TimeSpan.Parse(_slotTimeLeft)
 
             Dim timeLeft As TimeSpan = slotTime - st
 
-            _fileName = timeLeft.ToString()
-            LabelX19.Text = _fileName
+            _slotTimeLeft = timeLeft.ToString()
+            LabelX19.Text = _slotTimeLeft
 
             Dim st4 As TimeSpan = TimeSpan.Parse(jk("ÆÆ‰ÆÆ‰ÆÆ"))
             If st4 = timeLeft Then
@@ -608,7 +608,7 @@ Partial Public NotInheritable Class MainForm
 
             If _secondSlotStep = 0 Then
 
-                _fileName = LabelX16.Text
+                _slotTimeLeft = LabelX16.Text
 
                 Timer7.Enabled = True
 

@@ -204,19 +204,19 @@ Partial Public NotInheritable Class MainForm
     ''' <summary>
     ''' A Short holds values from -32768 to 32767. It starts at 0 until assigned.
     ''' </summary>
-    Private _alarmState As Short
+    Private _brightness As Short
     ''' <summary>
     ''' This and the counters below start at 0, the flags start at False, and the strings start
     ''' as Nothing until they are first assigned.
     ''' </summary>
-    Private _elapsedSeconds As Integer
-    Private _cycleIndex As Integer
-    Private _alertPending As Boolean
+    Private _alarmMinutesLeft As Integer
+    Private _mayRepeat As Integer
+    Private _skipToday As Boolean
     Private _alarmMuted As Boolean
-    Private _autoStopCounter As Integer = 3
-    Private _fileName As String
+    Private _repeatCountdown As Integer = 3
+    Private _slotTimeLeft As String
     Private _countdown As Integer
-    Private _countdown2 As Integer
+    Private _refreshCountdown As Integer
 
     ''' <summary>
     ''' The Declare binds to psapi.dll on the first call, so a missing library shows up as an
