@@ -10,25 +10,25 @@ Partial Public NotInheritable Class MainForm
         Dim firstOfMonth As New DateTime(1, month, 1)
         dayName = StringLookup.jk("")
         dayOfWeek = Weekday(Date.Now.Date, FirstDayOfWeek.Sunday)
-        If dayOfWeek = 1 Then
+        If dayOfWeek = FirstDayOfWeek.Sunday Then
             dayName = StringLookup.jk("")
         End If
-        If dayOfWeek = 2 Then
+        If dayOfWeek = FirstDayOfWeek.Monday Then
             dayName = StringLookup.jk("")
         End If
-        If dayOfWeek = 3 Then
+        If dayOfWeek = FirstDayOfWeek.Tuesday Then
             dayName = StringLookup.jk("")
         End If
-        If dayOfWeek = 4 Then
+        If dayOfWeek = FirstDayOfWeek.Wednesday Then
             dayName = StringLookup.jk("")
         End If
-        If dayOfWeek = 5 Then
+        If dayOfWeek = FirstDayOfWeek.Thursday Then
             dayName = StringLookup.jk("")
         End If
-        If dayOfWeek = 6 Then
+        If dayOfWeek = FirstDayOfWeek.Friday Then
             dayName = StringLookup.jk("")
         End If
-        If dayOfWeek = 7 Then
+        If dayOfWeek = FirstDayOfWeek.Saturday Then
             dayName = StringLookup.jk("")
         End If
         Try
@@ -107,7 +107,7 @@ Partial Public NotInheritable Class MainForm
                 End If
 
                 Select Case dayOfWeek
-                    Case 1  'Sunday
+                    Case FirstDayOfWeek.Sunday
                         If CheckBoxX8.Checked = True Then
                             If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
@@ -123,7 +123,7 @@ Partial Public NotInheritable Class MainForm
                                 End If
                             End If
                         End If
-                    Case 2  'Monday
+                    Case FirstDayOfWeek.Monday
                         If CheckBoxX2.Checked = True Then
                             If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
@@ -139,7 +139,7 @@ Partial Public NotInheritable Class MainForm
                                 End If
                             End If
                         End If
-                    Case 3  'Tueday
+                    Case FirstDayOfWeek.Tuesday
                         If CheckBoxX3.Checked = True Then
                             If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
@@ -155,7 +155,7 @@ Partial Public NotInheritable Class MainForm
                                 End If
                             End If
                         End If
-                    Case 4  'Wed
+                    Case FirstDayOfWeek.Wednesday
                         If CheckBoxX4.Checked = True Then
                             If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
@@ -171,7 +171,7 @@ Partial Public NotInheritable Class MainForm
                                 End If
                             End If
                         End If
-                    Case 5
+                    Case FirstDayOfWeek.Thursday
                         If CheckBoxX5.Checked = True Then
                             If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
@@ -187,7 +187,7 @@ Partial Public NotInheritable Class MainForm
                                 End If
                             End If
                         End If
-                    Case 6
+                    Case FirstDayOfWeek.Friday
                         If CheckBoxX6.Checked = True Then
                             If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
@@ -203,7 +203,7 @@ Partial Public NotInheritable Class MainForm
                                 End If
                             End If
                         End If
-                    Case 7
+                    Case FirstDayOfWeek.Saturday
                         If CheckBoxX7.Checked = True Then
                             If CheckBoxX10.Checked = True Then
                                 If TimeOfDay = CDate(firstAlarm) Or TimeOfDay = CDate(secondAlarm) Then
