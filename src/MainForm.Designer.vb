@@ -194,7 +194,7 @@ Partial Public NotInheritable Class MainForm
         AddHandler Me.ButtonX4.Click, AddressOf DeleteSoundFile
         AddHandler Me.ButtonX5.Click, AddressOf PlaySelectedSound
         AddHandler Me.ButtonX13.Click, AddressOf OnStopPlaybackClick
-        AddHandler Me.ButtonX6.Click, AddressOf ResumePlaybackAndPlay
+        AddHandler Me.ButtonX6.Click, AddressOf StartRadio
         AddHandler Me.ButtonX7.Click, AddressOf StopRadio
         AddHandler Me.ButtonX10.Click, AddressOf ShowAddStationForm
         AddHandler Me.ButtonX14.Click, AddressOf RemoveSelectedRadio

@@ -421,7 +421,7 @@ Partial Public NotInheritable Class MainForm
         End Try
 
     End Sub
-    Private Sub ResumePlaybackAndPlay(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub StartRadio(ByVal sender As Object, ByVal e As System.EventArgs)
         Timer4.Enabled = True
         PlaySelectedRadio(Nothing, Nothing)
     End Sub
