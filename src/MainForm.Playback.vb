@@ -5,8 +5,6 @@ Imports ___zalroto.StringLookup
 Partial Public NotInheritable Class MainForm
     Inherits System.Windows.Forms.Form
 
-#Region "  Settings and view mode  "
-
     Private Sub PlaySelectedSound(ByVal sender As Object, ByVal e As System.EventArgs)
         PlaybackHelper.KeepPlaying = 1
         Player.controls.stop()
@@ -225,7 +223,6 @@ Partial Public NotInheritable Class MainForm
         AddStationForm.Show()
     End Sub
 
-#End Region
 #Region " list radio1 "
 
     Public Sub AddRadioItem(ByVal name As String, ByVal url As String)
@@ -426,8 +423,6 @@ Partial Public NotInheritable Class MainForm
         PlaySelectedRadio(Nothing, Nothing)
     End Sub
 
-#Region "  Status loop  "
-
     Private Sub ToggleRadioIcon(ByVal sender As Object, ByVal e As System.EventArgs)
         Static _radioIconStep As Integer = 0
         If _radioIconStep = 0 Then
@@ -525,8 +520,6 @@ Partial Public NotInheritable Class MainForm
         Catch ex As Exception
         End Try
     End Sub
-
-#End Region
 
     Private Sub ToggleFirstAlarmSlot(ByVal sender As Object, ByVal e As System.EventArgs)
         Try

@@ -9,10 +9,6 @@ Partial Public NotInheritable Class MainForm
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' Windows Forms timers raise Tick on the UI thread. Their handlers can update controls
-    ''' directly, but a slow handler blocks the window and delays every other timer's ticks.
-    ''' </summary>
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents LabelX3 As DevComponents.DotNetBar.LabelX
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
@@ -114,9 +110,6 @@ Partial Public NotInheritable Class MainForm
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents Timer5 As System.Windows.Forms.Timer
     Friend WithEvents Panel9 As System.Windows.Forms.Panel
-    ''' <summary>
-    ''' A NotifyIcon appears in the tray only while Visible is True and an Icon is assigned.
-    ''' </summary>
     Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
     Friend WithEvents ComboItem21 As DevComponents.Editors.ComboItem
     Friend WithEvents CheckBoxX9 As DevComponents.DotNetBar.Controls.CheckBoxX
@@ -174,41 +167,13 @@ Partial Public NotInheritable Class MainForm
     Friend WithEvents ComboItem22 As DevComponents.Editors.ComboItem
 
 #Region "Structure And Variable(s) Declarations"
-    ''' <summary>
-    ''' Color is a structure, so until it is assigned this holds Color.Empty, which is distinct
-    ''' from Color.Black.
-    ''' </summary>
     Private _displayColor As System.Drawing.Color
-    ''' <summary>
-    ''' This field is Shared, so it holds one mutex for the whole process, used by every
-    ''' MainForm instance rather than created once per form.
-    ''' </summary>
     Private Shared _singleInstanceMutex As Mutex
-    ''' <summary>
-    ''' This is a read-only view, so the file list cannot be added to or removed from through
-    ''' this field. Changing the set means assigning a new collection.
-    ''' </summary>
     Private _mediaFiles As ReadOnlyCollection(Of String)
-    ''' <summary>
-    ''' Because the field is WithEvents, assigning a new player detaches the Handles-clause
-    ''' handlers from the old object and attaches them to the new one. Assigning Nothing leaves
-    ''' no handlers attached.
-    ''' </summary>
     Friend WithEvents Player As WMPLib.WindowsMediaPlayer
-    ''' <summary>
-    ''' An ArrayList stores Object, so each item read back needs a cast, and a wrong item type
-    ''' only fails at run time.
-    ''' </summary>
     Private _radioItems As ArrayList
     Private _currentRadioUrl As String
-    ''' <summary>
-    ''' A Short holds values from -32768 to 32767. It starts at 0 until assigned.
-    ''' </summary>
     Private _brightness As Short
-    ''' <summary>
-    ''' This and the counters below start at 0, the flags start at False, and the strings start
-    ''' as Nothing until they are first assigned.
-    ''' </summary>
     Private _alarmMinutesLeft As Integer
     Private _mayRepeat As Integer
     Private _skipToday As Boolean
@@ -218,31 +183,16 @@ Partial Public NotInheritable Class MainForm
     Private _countdown As Integer
     Private _refreshCountdown As Integer
 
-    ''' <summary>
-    ''' The Declare binds to psapi.dll on the first call, so a missing library shows up as an
-    ''' exception at that call, not at startup. The function trims pages from the given
-    ''' process's working set and returns nonzero on success and zero on failure. Trimmed pages
-    ''' fault back in as soon as they are touched again.
-    ''' </summary>
     Private Declare Function EmptyWorkingSet Lib "psapi.dll" (ByVal hProcess As Integer) As Integer
 #End Region
 
-    ''' <summary>
-    ''' DebuggerNonUserCode makes the debugger step over this method when Just My Code is
-    ''' enabled.
-    ''' </summary>
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
-            ' Components are released only on an explicit Dispose. When the finalizer calls
-            ' this with disposing False, managed objects may already be finalized, so they are
-            ' left alone.
             If disposing AndAlso _components IsNot Nothing Then
                 _components.Dispose()
             End If
         Finally
-            ' This runs in Finally so the base form still releases its window handle and child
-            ' controls even if a component throws while being disposed.
             MyBase.Dispose(disposing)
         End Try
     End Sub
